@@ -717,6 +717,16 @@ ErrorHandler:
     End Function
 
     ''' <summary>
+    ''' The quoted literal for a Recordset.Find criterion ("Column = " & result); an apostrophe in
+    ''' the text is doubled so the criterion stays valid.
+    ''' </summary>
+    Public Function Search_String_Quote_Fixer(ByVal strSearch As String) As String
+
+        Search_String_Quote_Fixer = "'" & Replace(strSearch, "'", "''") & "'"
+
+    End Function
+
+    ''' <summary>
     ''' DBNull becomes 0.
     ''' </summary>
     Public Function iDBInteger(ByVal IntegerValue As Field) As Integer

@@ -331,6 +331,13 @@ Module GlobalVariables
         Dim Query_Subgroups As Integer
     End Structure
 
+    'Purpose: the answers of frmContactNoName for a contact without a name
+    'Where to change: frmContactNoName
+    'Where used: the contact conversion
+    Public bolIgnoreThisContact As Boolean
+    Public bolDoNotAskAgain As Boolean
+    Public strContact_Name_Entered As String
+
     '****************************************************************************************
     'Purpose: result of a log in
     '****************************************************************************************

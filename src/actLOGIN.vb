@@ -643,4 +643,11 @@ L1:
         If bolBackgroundVerbose Then MsgBox("Error on Add Outlook Custom Fields To Fields List. Error: " & Err.Description)
         Resume L0
     End Sub
+    ''' <summary>
+    ''' Logs on again with the admin login on the main window's database, so ACTFM sees the latest
+    ''' users.
+    ''' </summary>
+    Public Sub Reopen_ACT_Database()
+        ACT_Login_With_Username_And_Password(ACT_Admin_Username, ACT_Admin_Password, frmMainInterface.txtDatabase.Text)
+    End Sub
 End Module

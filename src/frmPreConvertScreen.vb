@@ -182,15 +182,15 @@ Public Class frmPreConvertScreen
 ' "Conversion Done." even after a failure.
 Leave_click:
         frmStatusFormDisplay.PictureStop.Visible = False
-        PCRM_Status_Handling_Module("Conversion Done.")
-        PCRM_Status_Handling_Module("Conversion Done.", True)
+        LORVITEC_Status_Handling_Module("Conversion Done.", False)
+        LORVITEC_Status_Handling_Module("Conversion Done.", True)
         frmStatusFormDisplay.Show()
         frmStatusFormDisplay.BringToFront()
 
         Exit Sub
 
 Err_Handler:
-        PCRM_Status_Handling_Module("Error: " & strMessage & " on Process Contacts. Error: " & Err.Description, True)
+        LORVITEC_Status_Handling_Module("Error: " & strMessage & " on Process Contacts. Error: " & Err.Description, True)
         ' Resume clears the error and runs the same closing steps as a normal finish.
         Resume Leave_click
     End Sub

@@ -185,6 +185,14 @@ ErrorHandler:
 
   End Sub
 
+  Public Sub List_Selected_2005Contacts(ByVal iListType As Integer, ByVal strQuery As String, ByVal strACTUsername As String, ByVal strACTPassword As String, ByVal strGroupID As String)
+
+  End Sub
+
+  Public Sub Create_Calendar_Conversion_Array(ByVal strUserID As String, ByVal bolIncludePrivateActivities As Boolean, ByVal bolIncludePrivateContacts As Boolean, ByVal bolMatchRecordManager As Boolean)
+
+  End Sub
+
   Private Sub frmSelectContacts_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
     On Error GoTo ErrorHandler
 

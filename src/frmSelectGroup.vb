@@ -71,7 +71,7 @@ Public Class frmSelectGroup
         Exit Sub
 
 PROC_ERR:
-        PCRM_Status_Handling_Module("Error on selection of groups 1657. Error: " & Err.Description, True)
+        LORVITEC_Status_Handling_Module("Error on selection of groups 1657. Error: " & Err.Description, True)
     End Sub
 
     ''' <summary>

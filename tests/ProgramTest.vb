@@ -1,0 +1,90 @@
+Imports System.IO
+Imports System.Reflection
+Imports ACT_To_Outlook_Pro_2007_Edition
+
+<Assembly: Apartment(System.Threading.ApartmentState.STA)>
+
+''' <summary>
+''' Each test gets a home folder of its own (settings database, sample ACT! database, Outlook store)
+''' and answers the program's modal dialogs from its side with a timer, as a user would.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Protected WorkDir As String
+    Protected PadPath As String
+    Friend Main As frmMain
+    ''' <summary>Each modal dialog takes the next answer: the text of the button to press, or an
+    ''' action that fills and closes the dialog. With none left, OK (else Close) is pressed.</summary>
+    Protected Answers As New Queue(Of Object)
+    ''' <summary>The title and text of every modal dialog answered.</summary>
+    Protected Dialogs As New List(Of String)
+    Private WithEvents Answerer As Timer
+
+    <SetUp> Public Sub PrepareHome()
+        WorkDir = Path.Combine(Path.GetTempPath(), "a2o-" & Guid.NewGuid.ToString("N")) & "/"
+        Directory.CreateDirectory(WorkDir)
+        Dim binDir = TestContext.CurrentContext.TestDirectory
+        File.Copy(Path.Combine(binDir, "a2o2007ConvertionData.mdb"), WorkDir & "a2o2007ConvertionData.mdb")
+        PadPath = WorkDir & "Sample2007.pad"
+        File.Copy(Path.Combine(binDir, "Sample2007.pad"), PadPath)
+        Registry_Routines.Set_Registry_Data(7, WorkDir)
+        Registry_Routines.Set_Registry_Data(10, "")
+        Environment.SetEnvironmentVariable("OUTLOOK_STORE", WorkDir & "OutlookStore.xml")
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", Nothing)
+        GlobalVariables.MainSyncDBPath = WorkDir & "a2o2007ConvertionData.mdb"
+        Dim rstSettings As New ADODB.Recordset
+        Database_Access_Routines.Open_Records("Database_Setting", 3, "test", rstSettings)
+        rstSettings.Fields("Database").Value = PadPath
+        rstSettings.Fields("Username").Value = Common_GLobals.Our_License_Manager.VBarEncrypt("Chris Admin")
+        rstSettings.Fields("Password").Value = Common_GLobals.Our_License_Manager.VBarEncrypt("admin")
+        rstSettings.Update()
+        rstSettings.Close()
+        Answers.Clear()
+        Dialogs.Clear()
+        Answerer = New Timer With {.Interval = 50}
+        Answerer.Start()
+    End Sub
+
+    <TearDown> Public Sub LeaveHome()
+        Answerer.Stop()
+        If Main IsNot Nothing Then Main.Hide()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f IsNot Main AndAlso Not TypeOf f Is frmMain Then f.Dispose() Else f.Hide()
+        Next
+        Database_Access_Routines.Close_And_Clear_ACT_Database_Object()
+    End Sub
+
+    ''' <summary>Starts the program as a user does: the main window loads and is shown.</summary>
+    Friend Function Start_Program() As frmMain
+        Main = New frmMain()
+        Main.Show()
+        Application.DoEvents()
+        Return Main
+    End Function
+
+    Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            Answerer.Stop()
+            Dim text = TryCast(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), String)
+            Dialogs.Add(f.Text & ": " & If(text, f.Name))
+            Dim answer As Object = If(Answers.Count > 0, Answers.Dequeue(), "OK")
+            If TypeOf answer Is Action(Of Form) Then
+                DirectCast(answer, Action(Of Form))(f)
+            Else
+                Dim button = Find_Button(f, CStr(answer))
+                If button IsNot Nothing Then button.PerformClick() Else f.Close()
+            End If
+            Answerer.Start()
+            Exit For
+        Next
+    End Sub
+
+    Protected Shared Function Find_Button(parent As Control, text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then Return DirectCast(c, Button)
+            Dim inner = Find_Button(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+End Class
