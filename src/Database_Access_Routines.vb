@@ -860,7 +860,11 @@ Do_Contact_Error:
 
                 .bolUseCompanyName = rstRecords.Fields("Use_Company_Name").Value
                 .iSaveAsSetting = rstRecords.Fields("File_Contact_As").Value
-                .bolConvertHistory = rstRecords.Fields("Convert_History_Notes").Value
+                .bolConvertHistory = rstRecords.Fields("Convert_History").Value
+                .bolConvertNotes = rstRecords.Fields("Convert_Notes").Value
+                .strSalesHeading = Check_For_Null(rstRecords.Fields("strFutureString1"))
+                .strNotesHeading = Check_For_Null(rstRecords.Fields("strFutureString2"))
+                .strHistoryHeading = Check_For_Null(rstRecords.Fields("strFutureString3"))
                 .bolAddNotesOwner = rstRecords.Fields("Add_Notes_Owner").Value
                 .iMaxActivities = rstRecords.Fields("Max_Number_Of_History").Value
 

@@ -47,14 +47,14 @@ TryAGAIN:
                 chkConvertMeetings.Checked = .Fields("Convert_Meetings").Value
                 txtAppointments_Folder.Text = Check_For_Null(.Fields("Calendar_Folder_Name"))
                 txtAppointment_EntryID.Text = Check_For_Null(.Fields("Calendar_Folder_EntryID"))
-                txtAppointment_StoreID.Text = Check_For_Null(.Fields("Calendar_Folder_Name"))
+                txtAppointment_StoreID.Text = Check_For_Null(.Fields("Calendar_Folder_StoreID"))
 
                 chkConvertCalls.Checked = .Fields("Convert_Calls").Value
 
                 chkConvertToDo.Checked = .Fields("Convert_Todos").Value
                 txtTask_Folder.Text = Check_For_Null(.Fields("Todo_Folder_Name"))
                 txtTask_Folder_EntryID.Text = Check_For_Null(.Fields("Todo_Folder_EntryID"))
-                txtTask_Folder_StoreID.Text = Check_For_Null(.Fields("Todo_Folder_Name"))
+                txtTask_Folder_StoreID.Text = Check_For_Null(.Fields("Todo_Folder_StoreID"))
 
                 chkConvertAlarms.Checked = .Fields("Convert_Alarms").Value
                 chkEnablePrivateActivities.Checked = .Fields("Include_Private_Activities").Value

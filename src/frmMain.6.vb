@@ -102,6 +102,9 @@ PROC_ERR:
         ' global reference.
         GlobalVariables.frmMainInterface = Me
 
+        ' The switches the program itself was started with (-B background, -V verbose ...).
+        If System.Reflection.Assembly.GetEntryAssembly() Is System.Reflection.Assembly.GetExecutingAssembly() Then Parse_Command_Line_Parameters(Command())
+
         ' Showing the form and pumping messages now lets the status bar text below be painted
         ' while Load is still running.
         Show()

@@ -488,7 +488,7 @@ L1:
         ' e.g. ab"c becomes "ab""c".
         strSearch = "Select * From Field_Match Where ((Field_Match.ACT_Field_Number) = " & Chr(34) & Replace(strActFieldNumber, Chr(34), Chr(34) & Chr(34)) & Chr(34) & ");"
 
-        Open_Records(strSearch, 2, "Update ACT Field Map", RecFM)
+        RecFM.Open(strSearch, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + MainSyncDBPath + ";Persist Security Info=False;", CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
 
         With RecFM
 

@@ -53,6 +53,7 @@ Partial Friend Class frmMain
             ' Boolean columns are assigned without Check_For_Null. A NULL here raises an error and
             ' jumps to Display_Err_Msg.
             chkClearRecordBeforeUpdate.Checked = Database_Setting_Recordset.Fields("Clear_Before_Update").Value
+            chkIgnoreUpdateDates.Checked = Database_Setting_Recordset.Fields("Ignore_Update_Date").Value
             chkTagOutlookItem.Checked = Database_Setting_Recordset.Fields("Tag_Outlook_Item").Value
             chkConvertGroupsToCategories.Checked = Database_Setting_Recordset.Fields("Groups_Into_Outlook_Categories").Value
             chkMergeAddressLines.Checked = Database_Setting_Recordset.Fields("Merge_Address_Fields").Value
@@ -274,6 +275,7 @@ Display_Err_Msg:
                 .Fields("Outlook_Profile_Username").Value = txtOutlookProfileName.Text
                 .Fields("Outlook_Profile_Password").Value = Our_License_Manager.VBarEncrypt(txtOutlookProfilePassword.Text)
                 .Fields("Clear_Before_Update").Value = chkClearRecordBeforeUpdate.Checked
+                .Fields("Ignore_Update_Date").Value = chkIgnoreUpdateDates.Checked
                 .Fields("Tag_Outlook_Item").Value = chkTagOutlookItem.Checked
                 .Fields("Groups_Into_Outlook_Categories").Value = chkConvertGroupsToCategories.Checked
                 .Fields("Merge_Address_Fields").Value = chkMergeAddressLines.Checked

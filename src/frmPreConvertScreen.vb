@@ -107,6 +107,7 @@ Public Class frmPreConvertScreen
 
                 strMessage = "P10006"
                 User_Database_Settings(Total_User_Database_Settings - 1).bolConvertAlarms = (.Fields("Convert_Alarms").Value)
+                User_Database_Settings(Total_User_Database_Settings - 1).bolIncludePrivateActivities = (.Fields("Include_Private_Activities").Value)
                 User_Database_Settings(Total_User_Database_Settings - 1).bolConvertCalls = (.Fields("Convert_Calls").Value)
                 User_Database_Settings(Total_User_Database_Settings - 1).bolConvertMeetings = (.Fields("Convert_Meetings").Value)
                 User_Database_Settings(Total_User_Database_Settings - 1).bolConvertTodos = (.Fields("Convert_Todos").Value)

@@ -61,6 +61,45 @@ Public MustInherit Class ProgramTest
         Return Main
     End Function
 
+    ''' <summary>Clicks a control as the user does (its Click event).</summary>
+    Protected Shared Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Brings the tab page holding the control to the front, as the user does before using it.</summary>
+    Protected Shared Sub Show_Tab_Of(control As Control)
+        Dim parent = control.Parent
+        Do Until parent Is Nothing
+            If TypeOf parent Is TabPage Then DirectCast(parent.Parent, TabControl).SelectedTab = DirectCast(parent, TabPage)
+            parent = parent.Parent
+        Loop
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects the named user in the main window's list, as a click does.</summary>
+    Friend Sub Select_User(strUserName As String)
+        Dim item = Main.ListUsers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strUserName)
+        Main.ListUsers.SelectedItems.Clear()
+        item.Selected = True
+        Click(Main.ListUsers)
+    End Sub
+
+    ''' <summary>Reads (value Nothing) or writes a column of a row of the settings database.</summary>
+    Protected Function Settings_Value(strTable As String, strKeyColumn As String, strKey As String, strColumn As String, Optional value As Object = Nothing) As Object
+        Dim rstRecords As New ADODB.Recordset
+        Database_Access_Routines.Open_Records(strTable, 3, "test", rstRecords)
+        Do Until rstRecords.EOF OrElse (strKeyColumn Is Nothing OrElse CStr(rstRecords.Fields(strKeyColumn).Value) = strKey)
+            rstRecords.MoveNext()
+        Loop
+        If value IsNot Nothing Then
+            rstRecords.Fields(strColumn).Value = value
+            rstRecords.Update()
+        End If
+        Settings_Value = rstRecords.Fields(strColumn).Value
+        rstRecords.Close()
+    End Function
+
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For

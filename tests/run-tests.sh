@@ -2,7 +2,7 @@
 # Builds the program and its tests, then runs the tests under Mono and Xvfb in a home of their own.
 set -eu
 cd "$(dirname "$0")/.."
-dotnet build tests/Tests.vbproj -nologo -v q
+dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.16.3" -name nunit3-console.exe | head -n 1)
 export HOME=$(mktemp -d) MONO_IOMAP=all
 cd tests/bin/Debug/net48
