@@ -12,7 +12,7 @@ Module Registry_Routines
 
     ''' <summary>
     ''' Never returns Nothing and never raises: an unset or unreadable key gives its default, which is
-    ''' the program's folder for key 7 and "" for the others.
+    ''' the program's folder (with its separator at the end) for key 7 and "" for the others.
     ''' </summary>
     Public Function Get_Application_Registry_Data(ByVal iKey As Integer) As String
         Dim strValue As Object = Nothing
@@ -29,7 +29,7 @@ Module Registry_Routines
 
         If strValue Is Nothing OrElse CStr(strValue).Length = 0 Then
             If iKey = 7 Then
-                Return System.Windows.Forms.Application.StartupPath & "\"
+                Return System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar
             End If
             Return ""
         End If
