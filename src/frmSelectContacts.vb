@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports ADODB
+Imports Act.Framework.Contacts
 
 
 Partial Friend Class frmSelectContacts
@@ -20,6 +21,8 @@ Partial Friend Class frmSelectContacts
   Dim bolIncludePrivateActivites As Boolean
   Dim bolMatchRecordManager As Boolean
   Dim bolRetrievingList As Boolean
+  ' The contacts Create_Calendar_Conversion_Array found, listed by List_Selected_2005Contacts(2, ...).
+  Dim Calendar_Conversion_Array As List(Of Contact)
 
   Public Current_User As ListViewItem
 
@@ -185,11 +188,59 @@ ErrorHandler:
 
   End Sub
 
+  ''' <summary>
+  ''' Lists the contacts of the user logged on to ACT! (txtUserSelectedID) into ListContacts2
+  ''' (Company, Name) and ListContacts (Name, Company): iListType 0 all, 2 the calendar contacts of
+  ''' Create_Calendar_Conversion_Array, 3 the members of group strGroupID; the private-contact and
+  ''' record-manager rules are the form's fields. A Close click stops the listing.
+  ''' </summary>
   Public Sub List_Selected_2005Contacts(ByVal iListType As Integer, ByVal strQuery As String, ByVal strACTUsername As String, ByVal strACTPassword As String, ByVal strGroupID As String)
+    Dim Selected_Contacts As List(Of Contact)
+    Dim ACT_Contact As Contact
+    Dim strCompany As String
+    Dim strName As String
+    Dim iCount As Integer
+
+    ListContacts.Items.Clear()
+    ListContacts2.Items.Clear()
+    StatusBar1.Panels.Item(0).Text = "Total Contacts: 0"
+    MyRecordContactID = txtUserSelectedID.Text
+
+    Select Case iListType
+      Case 2
+        Selected_Contacts = Calendar_Conversion_Array
+      Case 3
+        Selected_Contacts = Get_Selected_ACT_Contacts(2, MyRecordContactID, strGroupID, False, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
+      Case Else
+        Selected_Contacts = Get_Selected_ACT_Contacts(0, MyRecordContactID, "", False, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
+    End Select
+
+    bolStopListingContacts = False
+    bolListingContacts = True
+    For Each ACT_Contact In Selected_Contacts
+      If bolStopListingContacts Then Exit For
+      iCount = iCount + 1
+      StatusBar1.Panels.Item(1).Text = "Listing contact " & iCount & " of " & Selected_Contacts.Count
+      strName = Check_For_Null_String(ACT_Contact.FullName)
+      strCompany = Check_For_Null_String(ACT_Contact.FieldValue("TBL_CONTACT.COMPANYNAME"))
+      ListContacts2.Items.Add(strCompany).SubItems.Add(strName)
+      ListContacts.Items.Add(strName).SubItems.Add(strCompany)
+      StatusBar1.Panels.Item(0).Text = "Total Contacts: " & iCount
+      ' Lets a Close click reach CancelConvert_Click while the list fills.
+      Application.DoEvents()
+    Next
+    bolListingContacts = False
 
   End Sub
 
+  ''' <summary>
+  ''' Finds the contacts with a call, meeting or to-do scheduled for the user strUserID (the ID of
+  ''' the user's own contact), for List_Selected_2005Contacts(2, ...).
+  ''' </summary>
   Public Sub Create_Calendar_Conversion_Array(ByVal strUserID As String, ByVal bolIncludePrivateActivities As Boolean, ByVal bolIncludePrivateContacts As Boolean, ByVal bolMatchRecordManager As Boolean)
+
+    MyRecordContactID = strUserID
+    Calendar_Conversion_Array = Get_Selected_ACT_Contacts(1, strUserID, "", False, bolIncludePrivateContacts, bolIncludePrivateActivities, bolMatchRecordManager)
 
   End Sub
 

@@ -61,6 +61,23 @@ Public MustInherit Class ProgramTest
         Return Main
     End Function
 
+    ''' <summary>Starts the program, lets the licence-checked jobs run (the test stands behind the
+    ''' licence check) and takes the sample user as the current, checked user.</summary>
+    Friend Sub Start_As_User(user As String, password As String)
+        Start_Program()
+        GlobalVariables.bolValidLicense = True
+        Use_User(user, password)
+    End Sub
+
+    ''' <summary>Checks the user in the main window's list, which makes it the current user, and
+    ''' types its ACT! login.</summary>
+    Friend Sub Use_User(user As String, password As String)
+        Main.ListUsers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = user).Checked = True
+        Application.DoEvents()
+        Main.txtUsernameLogin.Text = user
+        Main.txtACTUserPassword.Text = password
+    End Sub
+
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For

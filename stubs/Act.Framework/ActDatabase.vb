@@ -48,7 +48,9 @@
 ' History type numbers follow the program's HISTORY TYPES list (0 call attempt, 1 call completed,
 ' 5 letter sent, 6 meeting held, 8 to-do done, 13 contact updated / field changed, 16 e-mail sent...).
 ' A contact's record manager is kept only in its recordManager attribute; the
-' TBL_CONTACT.RECORDMANAGER field reads it from there (ContactRecord.GetValue).
+' TBL_CONTACT.RECORDMANAGER field reads it from there (ContactRecord.GetValue). Where the SDK names
+' a user (a contact's record manager, the user an activity is scheduled for) it gives the ID of the
+' user's own contact (UserContactId), the ID the program keeps its users by.
 
 Imports System.Globalization
 Imports System.IO
@@ -182,6 +184,13 @@ Namespace Act.Framework
                 If String.Equals(user.Login, login, StringComparison.OrdinalIgnoreCase) Then Return user
             Next
             Return Nothing
+        End Function
+
+        ''' <summary>The ID of a user's own contact (My Record), or Guid.Empty for an unknown user or one without.</summary>
+        Friend Function UserContactId(ByVal login As String) As Guid
+            Dim user = FindUser(login)
+            If user Is Nothing OrElse Not user.ContactId.HasValue Then Return Guid.Empty
+            Return user.ContactId.Value
         End Function
 
         Friend Function FindContact(ByVal id As Guid) As ContactRecord

@@ -7,7 +7,7 @@ Namespace Act.Framework
 
     ''' <summary>
     ''' The entry point: LogOn reads the database file (anew at each LogOn) and checks the user;
-    ''' Contacts and Groups then answer from what was read.
+    ''' Contacts, Groups and Activities then answer from what was read.
     ''' </summary>
     Public Class ActFramework
 
@@ -15,6 +15,7 @@ Namespace Act.Framework
         Private _user As UserRecord
         Private _contacts As Global.Act.Framework.Contacts.ContactManager
         Private _groups As Global.Act.Framework.Groups.GroupManager
+        Private _activities As Global.Act.Framework.Activities.ActivityManager
 
         Public Sub New()
         End Sub
@@ -42,6 +43,7 @@ Namespace Act.Framework
             _user = account
             _contacts = New Global.Act.Framework.Contacts.ContactManager(Me)
             _groups = New Global.Act.Framework.Groups.GroupManager(Me)
+            _activities = New Global.Act.Framework.Activities.ActivityManager(Me)
         End Sub
 
         Public ReadOnly Property IsLoggedOn As Boolean
@@ -56,6 +58,7 @@ Namespace Act.Framework
             _user = Nothing
             _contacts = Nothing
             _groups = Nothing
+            _activities = Nothing
         End Sub
 
         Public ReadOnly Property Contacts As Global.Act.Framework.Contacts.ContactManager
@@ -69,6 +72,13 @@ Namespace Act.Framework
             Get
                 CheckLoggedOn()
                 Return _groups
+            End Get
+        End Property
+
+        Public ReadOnly Property Activities As Global.Act.Framework.Activities.ActivityManager
+            Get
+                CheckLoggedOn()
+                Return _activities
             End Get
         End Property
 

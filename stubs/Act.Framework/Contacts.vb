@@ -2,6 +2,7 @@
 ' ACT! database. This file holds the contacts: their manager, list, records and field descriptors.
 
 Imports System.Collections
+Imports Act.Framework.Groups
 Imports Act.Shared.Collections
 
 Namespace Act.Framework.Contacts
@@ -40,7 +41,19 @@ Namespace Act.Framework.Contacts
                     End If
                     Return record.GetValue(fieldName)
                 End Function)
-            Return New ContactList(sorted.Select(Function(r) New Contact(r)))
+            Return New ContactList(sorted.Select(Function(r) New Contact(r, database)))
+        End Function
+
+        ''' <summary>
+        ''' The contacts the logged-on user can see, in the order of the file: all of them but the
+        ''' private contacts of other record managers.
+        ''' </summary>
+        Public Function GetContacts() As ContactList
+            Dim database = _framework.Database
+            Dim login = _framework.CurrentUser.Login
+            Return New ContactList(database.Contacts.
+                Where(Function(r) Not r.IsPrivate OrElse String.Equals(r.RecordManager, login, StringComparison.OrdinalIgnoreCase)).
+                Select(Function(r) New Contact(r, database)))
         End Function
 
     End Class
@@ -75,9 +88,11 @@ Namespace Act.Framework.Contacts
     Public Class Contact
 
         Friend ReadOnly Record As ContactRecord
+        Private ReadOnly _database As ActDatabase
 
-        Friend Sub New(ByVal record As ContactRecord)
+        Friend Sub New(ByVal record As ContactRecord, ByVal database As ActDatabase)
             Me.Record = record
+            _database = database
         End Sub
 
         ''' <summary>The TBL_CONTACT.FULLNAME value: "" when blank, Nothing when the record has none.</summary>
@@ -90,6 +105,33 @@ Namespace Act.Framework.Contacts
         Public ReadOnly Property ID As Guid
             Get
                 Return Record.Id
+            End Get
+        End Property
+
+        ''' <summary>A field's value by its table name, like "TBL_CONTACT.COMPANYNAME"; Nothing when the record has none.</summary>
+        Public ReadOnly Property FieldValue(ByVal fieldName As String) As String
+            Get
+                Return Record.GetValue(fieldName)
+            End Get
+        End Property
+
+        ''' <summary>The ID of the record manager's own contact; Guid.Empty when the manager has none.</summary>
+        Public ReadOnly Property RecordManagerID As Guid
+            Get
+                Return _database.UserContactId(Record.RecordManager)
+            End Get
+        End Property
+
+        Public ReadOnly Property IsPrivate As Boolean
+            Get
+                Return Record.IsPrivate
+            End Get
+        End Property
+
+        ''' <summary>The groups the contact is a member of, in the order of the file.</summary>
+        Public ReadOnly Property Groups As GroupList
+            Get
+                Return New GroupList(Record.GroupIds.Select(Function(id) New Group(_database.GroupsById(id))))
             End Get
         End Property
 
