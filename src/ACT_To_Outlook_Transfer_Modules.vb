@@ -12,8 +12,106 @@ Imports Act.Shared.Collections
 ''' </summary>
 Module ACT_To_Outlook_Transfer_Modules
 
+    ''' <summary>
+    ''' Converts the contacts of every user in User_Database_Settings, in order, into the user's
+    ''' Outlook contact folder. A user whose ACT! logon fails is reported and skipped; the Stop
+    ''' picture (bolCancelConversion) ends the run after the current contact.
+    ''' </summary>
     Public Sub Process_User_Contacts()
+        Dim iUser As Integer
+        Dim ACT_Login As Login_Record
+        Dim strDebug As String
 
+        On Error GoTo Process_Error
+
+        strDebug = "PU1001"
+        bolDoNotAskAgain = False
+        If Not Retrieve_Database_Settings_To_Memory() Then Exit Sub
+        Setup_Global_Array_Of_Fields_To_Convert()
+        Set_History_Bit_Array()
+
+        strDebug = "PU1002"
+        LORVITEC_Status_Handling_Module("Starting Outlook", False)
+        If Not Start_Outlook(frmMainInterface.txtOutlookProfileName.Text, frmMainInterface.txtOutlookProfilePassword.Text) Then Exit Sub
+
+        For iUser = 0 To Total_User_Database_Settings - 1
+            If bolCancelConversion Then Exit For
+
+            strDebug = "PU1003"
+            Current_User_Database_Settings = User_Database_Settings(iUser)
+            LORVITEC_Status_Handling_Module("Logging on to ACT! as " & Current_User_Database_Settings.strACTUsername, False)
+            ACT_Login = ACT_Login_With_Username_And_Password(Current_User_Database_Settings.strACTUsernameLogin, Current_User_Database_Settings.strACTUserPassword, frmMainInterface.txtDatabase.Text)
+
+            If ACT_Login.bolLoginSuccess = False Then
+                LORVITEC_Status_Handling_Module("Failed to log on to ACT! as " & Current_User_Database_Settings.strACTUsername & ". The user is skipped.", True)
+            Else
+                ' Filter 3 is "Do Not Process Contacts"; without a contact folder there is nowhere to
+                ' put them.
+                strDebug = "PU1004"
+                If Current_User_Database_Settings.iFilteringType <> 3 And Current_User_Database_Settings.strContactFolderEntryID.Length > 0 Then
+                    Process_Contacts_Of_User(iUser)
+                End If
+
+                strDebug = "PU1005"
+                Current_User_Database_Settings.bolThisUserHasBeenProcessed = True
+                With Current_User_Database_Settings.Statistics
+                    LORVITEC_Status_Handling_Module(Current_User_Database_Settings.strACTUsername & ": contacts added " & .iContactsAdded & ", updated " & .iContactsUpdated & ", removed " & .iContactsRemoved & ", analyzed " & .iTotalContactsAnalyzed, True)
+                End With
+            End If
+
+            User_Database_Settings(iUser) = Current_User_Database_Settings
+            Close_And_Clear_ACT_Database_Object()
+        Next
+
+Process_Exit:
+        Exit Sub
+Process_Error:
+        LORVITEC_Status_Handling_Module("Error: " & strDebug & " on Process User Contacts. Error: " & Err.Description, True)
+        Close_And_Clear_ACT_Database_Object()
+        Resume Process_Exit
+    End Sub
+
+    ''' <summary>
+    ''' The contact pass of one user, logged on to ACT! as that user: converts the selected
+    ''' contacts, then removes the Outlook items of contacts that no longer exist in ACT!.
+    ''' </summary>
+    Private Sub Process_Contacts_Of_User(ByVal iUserIndex As Integer)
+        Dim Selected_Contacts As List(Of Contact)
+        Dim ACT_Contact As Contact
+        Dim strDebug As String
+
+        On Error GoTo Contacts_Error
+
+        strDebug = "PC1001"
+        If Not Mount_Outlook_Contact_Folder(Current_User_Database_Settings.strContactFolderEntryID, Current_User_Database_Settings.strContactFolderStoreID) Then
+            LORVITEC_Status_Handling_Module("The contact folder of " & Current_User_Database_Settings.strACTUsername & " could not be opened.", True)
+            Exit Sub
+        End If
+        Open_Contact_Index(iUserIndex)
+        Open_History_Index(Current_User_Database_Settings.User_History_Database)
+
+        strDebug = "PC1002"
+        With Current_User_Database_Settings
+            Selected_Contacts = Get_Selected_ACT_Contacts(.iFilteringType, .strACTUniqueID, .strGroupID, .bolIncludeSubgroups, .bolIncludePrivateContacts, .bolIncludePrivateActivities, .bolMatchManagerField)
+        End With
+        Current_User_Database_Settings.Statistics.iNumberOfContacts = Selected_Contacts.Count
+
+        For Each ACT_Contact In Selected_Contacts
+            strDebug = "PC1003"
+            Convert_ACT_Contact(ACT_Contact)
+            If bolCancelConversion Then GoTo Contacts_Exit
+        Next
+
+        strDebug = "PC1004"
+        Remove_Deleted_ACT_Contacts()
+
+Contacts_Exit:
+        Close_Contact_Index()
+        Close_History_Index()
+        Exit Sub
+Contacts_Error:
+        LORVITEC_Status_Handling_Module("Error: " & strDebug & " on Process Contacts. Error: " & Err.Description, True)
+        Resume Contacts_Exit
     End Sub
 
     ''' <summary>
@@ -74,5 +172,254 @@ Module ACT_To_Outlook_Transfer_Modules
 
         Get_Selected_ACT_Contacts = Selected_Contacts
     End Function
+
+    ''' <summary>
+    ''' Adds or updates the Outlook item of one ACT! contact in the mounted contact folder and
+    ''' records it in the user's contact index. An item is updated only when the contact changed
+    ''' since the last conversion, or always with Force Overwrite (bolIgnoreUpdateDates).
+    ''' </summary>
+    Private Sub Convert_ACT_Contact(ByVal ACT_Contact As Contact)
+        Dim OR_Record As Outlook_ID_Record
+        Dim strContactID As String
+        Dim strFullName As String
+        Dim strCategories As String
+        Dim ACT_Group As Group
+        Dim frmNoName As frmContactNoName
+        Dim bolNewItem As Boolean
+        Dim iField As Integer
+        Dim strDebug As String
+
+        On Error GoTo Convert_Error
+
+        strDebug = "CC1001"
+        strContactID = ACT_Contact.ID.ToString
+        strFullName = Check_For_Null_String(ACT_Contact.FullName)
+        Current_User_Database_Settings.Statistics.iTotalContactsAnalyzed = Current_User_Database_Settings.Statistics.iTotalContactsAnalyzed + 1
+        LORVITEC_Status_Handling_Module("Analyzing contact " & Current_User_Database_Settings.Statistics.iTotalContactsAnalyzed & " of " & Current_User_Database_Settings.Statistics.iNumberOfContacts & ": " & strFullName, False)
+
+        strDebug = "CC1002"
+        OR_Record = Get_Outlook_Record(strContactID, olContact)
+        outContact = Nothing
+        If OR_Record.EntryID.Length > 0 Then outContact = Find_Outlook_Item(OR_Record.EntryID, OR_Record.StoreID)
+        bolNewItem = outContact Is Nothing
+        ' An item unchanged since the last conversion is left as it is.
+        If Not (bolNewItem Or OR_Record.New_Record Or Current_Database_Settings.bolIgnoreUpdateDates Or ACT_Contact.EditDate > OR_Record.ACT_Update_Date) Then Exit Sub
+
+        strDebug = "CC1003"
+        If strFullName.Length = 0 And Current_Database_Settings.bolUseCompanyName Then
+            strFullName = Check_For_Null_String(ACT_Contact.FieldValue("TBL_CONTACT.COMPANYNAME"))
+        End If
+        If strFullName.Length = 0 Then
+            ' With "Do not ask again" such contacts are skipped; closing the dialog skips it too.
+            If bolDoNotAskAgain Then Exit Sub
+            bolIgnoreThisContact = True
+            strContact_Name_Entered = ""
+            frmNoName = New frmContactNoName
+            frmNoName.ShowDialog()
+            frmNoName.Dispose()
+            If bolIgnoreThisContact Then Exit Sub
+            strFullName = strContact_Name_Entered
+        End If
+
+        strDebug = "CC1004"
+        If bolNewItem Then
+            If Current_Database_Settings.strContactFormToUse = "Default" Or Len(Current_Database_Settings.strContactFormToUse) = 0 Then
+                outContact = oContactItemsInFolder.Add()
+            Else
+                outContact = oContactItemsInFolder.Add(Current_Database_Settings.strContactFormToUse)
+            End If
+        ElseIf Current_Database_Settings.bolClearRecordBeforeUpdate Then
+            Clear_Outlook_Fields(outContact)
+        End If
+
+        strDebug = "CC1005"
+        For iField = 0 To iNumber_Outlook_Fields - 1
+            With Outlook_Fields_To_Convert(iField)
+                If .User_Defined Then
+                    Set_Outlook_User_Property(outContact, .Outlook_Field_Name, .Outlook_Field_Type, ACT_Field_Value(ACT_Contact, .ACT_Field_ID))
+                ElseIf Is_Outlook_Standard_Field(.Outlook_Field_Name) Then
+                    Set_Outlook_Field(.Outlook_Field_Name, ACT_Field_Value(ACT_Contact, .ACT_Field_ID), outContact)
+                End If
+            End With
+        Next
+
+        strDebug = "CC1006"
+        ' A company name or a name entered in the dialog stands in for the missing full name.
+        If strFullName <> Check_For_Null_String(ACT_Contact.FullName) Then outContact.FullName = strFullName
+
+        If Current_Database_Settings.bolConvertGroupsToCategories Then
+            strCategories = ""
+            For Each ACT_Group In ACT_Contact.Groups
+                strCategories = strCategories & IIf(strCategories.Length > 0, ", ", "") & ACT_Group.Name
+            Next
+            outContact.Categories = strCategories
+        End If
+
+        If Current_Database_Settings.iSaveAsSetting >= 0 Then
+            outContact.FileAs = Build_File_As(Current_Database_Settings.iSaveAsSetting, outContact)
+        End If
+
+        strDebug = "CC1007"
+        outContact.Save()
+        Update_Contacts_Sync_Data(OR_Record.Record_ID, ACT_Contact.EditDate, outContact.EntryID, oContacts.StoreID, outContact.LastModificationTime, strContactID)
+
+        If bolNewItem Then
+            Current_User_Database_Settings.Statistics.iContactsAdded = Current_User_Database_Settings.Statistics.iContactsAdded + 1
+        Else
+            Current_User_Database_Settings.Statistics.iContactsUpdated = Current_User_Database_Settings.Statistics.iContactsUpdated + 1
+        End If
+
+Convert_Exit:
+        Exit Sub
+Convert_Error:
+        LORVITEC_Status_Handling_Module("Error: " & strDebug & " on Convert Contact " & strFullName & ". Error: " & Err.Description, True)
+        Resume Convert_Exit
+    End Sub
+
+    ''' <summary>
+    ''' The text an ACT! field gives its Outlook field, with the options of the Conversion Options
+    ''' tab: address line 1 merged with lines 2 and 3, and a phone number with the country code
+    ''' before it and the ACT! extension of that number after it. A field without a value gives "".
+    ''' </summary>
+    Private Function ACT_Field_Value(ByVal ACT_Contact As Contact, ByVal strACTField As String) As String
+        Dim strValue As String
+        Dim strPart As String
+        Dim iLine As Integer
+
+        strValue = Check_For_Null_String(ACT_Contact.FieldValue(strACTField))
+
+        With Current_Database_Settings
+            If .bolMergeAddressLines And UCase(strACTField) Like "*_LINE1" Then
+                For iLine = 2 To 3
+                    strPart = Check_For_Null_String(ACT_Contact.FieldValue(Left(strACTField, Len(strACTField) - 1) & iLine))
+                    If strPart.Length > 0 Then strValue = strValue & IIf(strValue.Length > 0, vbCrLf, "") & strPart
+                Next
+            End If
+
+            If UCase(strACTField) Like "*_PHONE" And strValue.Length > 0 Then
+                If .bolAddCountryCode Then strValue = .strCountryCode & " " & strValue
+                ' The extension of a phone field is the field of the same name ending in _EXT.
+                strPart = Check_For_Null_String(ACT_Contact.FieldValue(strACTField & "_EXT"))
+                If .bolMergePhoneNumbers And strPart.Length > 0 Then strValue = strValue & .strExtensionPhone & strPart
+            End If
+        End With
+
+        ACT_Field_Value = strValue
+    End Function
+
+    ''' <summary>
+    ''' Writes a value to the item's user-defined field of that name, first adding the field with the
+    ''' Outlook type of strFieldType ("s" text 1, "n" number 3, "d" date 5) when the item has none.
+    ''' A number or date field keeps its value when the ACT! value is not a number or a date.
+    ''' </summary>
+    Private Sub Set_Outlook_User_Property(ByVal OutlookContactItem As Object, ByVal strFieldName As String, ByVal strFieldType As String, ByVal strFieldValue As String)
+        Dim objUserProperty As Object
+        Dim iCount As Integer
+
+        objUserProperty = Nothing
+        For iCount = 1 To OutlookContactItem.UserProperties.Count
+            If OutlookContactItem.UserProperties.Item(iCount).Name = strFieldName Then objUserProperty = OutlookContactItem.UserProperties.Item(iCount)
+        Next
+
+        Select Case strFieldType
+            Case "n"
+                If objUserProperty Is Nothing Then objUserProperty = OutlookContactItem.UserProperties.Add(strFieldName, olNumber)
+                If IsNumeric(strFieldValue) Then objUserProperty.Value = CDbl(strFieldValue)
+            Case "d"
+                If objUserProperty Is Nothing Then objUserProperty = OutlookContactItem.UserProperties.Add(strFieldName, olDateTime)
+                If IsDate(strFieldValue) Then objUserProperty.Value = CDate(strFieldValue)
+            Case Else
+                If objUserProperty Is Nothing Then objUserProperty = OutlookContactItem.UserProperties.Add(strFieldName, olText)
+                objUserProperty.Value = strFieldValue
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The File As text for choice iSaveAsSetting of ComboFileContactAs (0 Company, 1 (Company)
+    ''' Last, First, 2 First Last, 3 Last, First, 4 Last, First (Company), 5 Last, First - Company,
+    ''' 6 Last, First Company, 7 to 9 as 4 to 6 with Force Last, Remainder), built from the item's
+    ''' first, last, full and company names. "Force Last, Remainder" puts the last word of the full
+    ''' name first. An empty name or company is left out with its punctuation.
+    ''' </summary>
+    Private Function Build_File_As(ByVal iSaveAsSetting As Integer, ByVal OutlookContactItem As Object) As String
+        Dim strName As String
+        Dim strCompany As String
+
+        strCompany = OutlookContactItem.CompanyName
+        Select Case iSaveAsSetting
+            Case 2
+                strName = Trim(OutlookContactItem.FirstName & " " & OutlookContactItem.LastName)
+            Case 7, 8, 9
+                strName = Trim(OutlookContactItem.FullName)
+                If InStrRev(strName, " ") > 0 Then strName = Mid(strName, InStrRev(strName, " ") + 1) & ", " & Trim(Left(strName, InStrRev(strName, " ") - 1))
+            Case Else
+                strName = OutlookContactItem.LastName
+                If Len(OutlookContactItem.FirstName) > 0 Then strName = strName & IIf(strName.Length > 0, ", ", "") & OutlookContactItem.FirstName
+        End Select
+
+        If strCompany.Length = 0 Then Return strName
+        If strName.Length = 0 Then Return strCompany
+        Select Case iSaveAsSetting
+            Case 0
+                Build_File_As = strCompany
+            Case 1
+                Build_File_As = "(" & strCompany & ") " & strName
+            Case 4, 7
+                Build_File_As = strName & " (" & strCompany & ")"
+            Case 5, 8
+                Build_File_As = strName & " - " & strCompany
+            Case 6, 9
+                Build_File_As = strName & " " & strCompany
+            Case Else
+                Build_File_As = strName
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' The Outlook item with that EntryID, or Nothing when it is gone (Outlook raises then).
+    ''' </summary>
+    Private Function Find_Outlook_Item(ByVal strEntryID As String, ByVal strStoreID As String) As Object
+        On Error Resume Next
+        Find_Outlook_Item = gOutlookNamespace.GetItemFromID(strEntryID, strStoreID)
+        If Err.Number <> 0 Then Find_Outlook_Item = Nothing
+    End Function
+
+    ''' <summary>
+    ''' Deletes the Outlook items, and the rows of the user's contact index, of the contacts that no
+    ''' longer exist in ACT! (among the contacts the logged-on user can see).
+    ''' </summary>
+    Private Sub Remove_Deleted_ACT_Contacts()
+        Dim Existing_IDs As New List(Of String)
+        Dim Deleted_Rows As New List(Of Outlook_ID_Record)
+        Dim OR_Record As Outlook_ID_Record
+        Dim ACT_Contact As Contact
+        Dim outItem As Object
+
+        For Each ACT_Contact In ACTFM.Contacts.GetContacts()
+            Existing_IDs.Add(ACT_Contact.ID.ToString)
+        Next
+
+        ' The rows are collected first: deleting moves the index cursor.
+        OR_Record = Nothing
+        With rstContactSyncDB
+            If .RecordCount > 0 Then .MoveFirst()
+            Do While Not .EOF
+                If Not Existing_IDs.Contains(LCase(Check_For_Null(.Fields("ACT_Contact_ID")))) Then
+                    OR_Record.Record_ID = .Fields("ID").Value
+                    OR_Record.EntryID = Check_For_Null(.Fields("Outlook_EntryID"))
+                    OR_Record.StoreID = Check_For_Null(.Fields("Outlook_StoreID"))
+                    Deleted_Rows.Add(OR_Record)
+                End If
+                .MoveNext()
+            Loop
+        End With
+
+        For Each OR_Record In Deleted_Rows
+            outItem = Find_Outlook_Item(OR_Record.EntryID, OR_Record.StoreID)
+            If Not outItem Is Nothing Then outItem.Delete()
+            Delete_Record_From_Contacts_Database(OR_Record.Record_ID)
+            Current_User_Database_Settings.Statistics.iContactsRemoved = Current_User_Database_Settings.Statistics.iContactsRemoved + 1
+        Next
+    End Sub
 
 End Module

@@ -18,6 +18,9 @@ Public MustInherit Class ProgramTest
     ''' <summary>The title and text of every modal dialog answered.</summary>
     Protected Dialogs As New List(Of String)
     Private WithEvents Answerer As Timer
+    ''' <summary>The dialogs answered and still open. An answer that opens further dialogs (Process
+    ''' Users) posts its click with BeginInvoke, so they are answered while it runs.</summary>
+    Private Answering As New List(Of Form)
 
     <SetUp> Public Sub PrepareHome()
         WorkDir = Path.Combine(Path.GetTempPath(), "a2o-" & Guid.NewGuid.ToString("N")) & "/"
@@ -40,6 +43,7 @@ Public MustInherit Class ProgramTest
         rstSettings.Close()
         Answers.Clear()
         Dialogs.Clear()
+        Answering.Clear()
         Answerer = New Timer With {.Interval = 50}
         Answerer.Start()
     End Sub
@@ -79,9 +83,11 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        Answering.RemoveAll(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse Not f.Visible Then Continue For
+            If Not f.Modal OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
             Answerer.Stop()
+            Answering.Add(f)
             Dim text = TryCast(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), String)
             Dialogs.Add(f.Text & ": " & If(text, f.Name))
             Dim answer As Object = If(Answers.Count > 0, Answers.Dequeue(), "OK")

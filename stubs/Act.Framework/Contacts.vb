@@ -128,6 +128,13 @@ Namespace Act.Framework.Contacts
             End Get
         End Property
 
+        ''' <summary>When the contact was last changed; Date.MinValue when the file gives no date.</summary>
+        Public ReadOnly Property EditDate As Date
+            Get
+                Return Record.EditDate.GetValueOrDefault()
+            End Get
+        End Property
+
         ''' <summary>The groups the contact is a member of, in the order of the file.</summary>
         Public ReadOnly Property Groups As GroupList
             Get

@@ -59,7 +59,26 @@ Namespace Outlook
         Public Property FileAs As String = ""
         Public Property FirstName As String = ""
         Public Property FTPSite As String = ""
-        Public Property FullName As String = ""
+        Private strFullName As String = ""
+
+        ''' <summary>
+        ''' Setting the full name splits it as Outlook does: the first word becomes FirstName, the
+        ''' last word LastName and any words between them MiddleName.
+        ''' </summary>
+        Public Property FullName As String
+            Get
+                FullName = strFullName
+            End Get
+            Set(ByVal Value As String)
+                Dim strWords() As String
+
+                strFullName = If(Value, "")
+                strWords = strFullName.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                FirstName = If(strWords.Length > 0, strWords(0), "")
+                LastName = If(strWords.Length > 1, strWords(strWords.Length - 1), "")
+                MiddleName = If(strWords.Length > 2, String.Join(" ", strWords, 1, strWords.Length - 2), "")
+            End Set
+        End Property
         Public Property Gender As Integer
         Public Property GovernmentIDNumber As String = ""
         Public Property Hobby As String = ""

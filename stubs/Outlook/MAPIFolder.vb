@@ -146,12 +146,15 @@ Namespace Outlook
 
         ''' <summary>
         ''' A new contact for this folder. It enters the folder, and gets its EntryID, at its first
-        ''' Save. Only contact items exist in this stand-in, so ItemType is not looked at.
+        ''' Save. Only contact items exist in this stand-in: an ItemType given as text is the message
+        ''' class of a custom contact form ("IPM.Contact.Customer"), and item type numbers are not
+        ''' looked at.
         ''' </summary>
         Public Function Add(Optional ByVal ItemType As Object = Nothing) As Object
             Dim objItem As New ContactItem
 
             objItem.elmFolder = elmFolder
+            If TypeOf ItemType Is String Then objItem.MessageClass = ItemType
             Add = objItem
         End Function
 

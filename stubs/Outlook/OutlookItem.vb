@@ -15,6 +15,7 @@ Namespace Outlook
         Private elmItem As XmlElement
         Friend elmFolder As XmlElement
         Private strEntryID As String = ""
+        Private dtLastModificationTime As Date = Now
         Private colUserProperties As New UserProperties
 
         ''' <summary>
@@ -33,6 +34,15 @@ Namespace Outlook
             End Get
         End Property
 
+        ''' <summary>
+        ''' When the item was last saved; an item never saved has the time it was made.
+        ''' </summary>
+        Public ReadOnly Property LastModificationTime() As Date
+            Get
+                LastModificationTime = dtLastModificationTime
+            End Get
+        End Property
+
         Public ReadOnly Property UserProperties() As UserProperties
             Get
                 UserProperties = colUserProperties
@@ -41,7 +51,7 @@ Namespace Outlook
 
         ''' <summary>
         ''' Writes the item to its folder in the store and the store to its file. The first Save
-        ''' gives the item its EntryID.
+        ''' gives the item its EntryID; every Save sets LastModificationTime.
         ''' </summary>
         Public Sub Save()
             Dim objNewItem As Object
@@ -57,6 +67,8 @@ Namespace Outlook
                 elmFolder.AppendChild(elmItem)
             End If
             elmItem.IsEmpty = True
+            dtLastModificationTime = Now
+            elmItem.SetAttribute("LastModificationTime", dtLastModificationTime.ToString("o", CultureInfo.InvariantCulture))
 
             ' Only values that differ from a new item's are written.
             objNewItem = Activator.CreateInstance(Me.GetType(), True)
@@ -104,6 +116,9 @@ Namespace Outlook
             elmItem = elmStored
             elmFolder = elmStored.ParentNode
             strEntryID = elmStored.GetAttribute("EntryID")
+            If elmStored.HasAttribute("LastModificationTime") Then
+                dtLastModificationTime = Date.Parse(elmStored.GetAttribute("LastModificationTime"), CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind)
+            End If
             For Each elmValue In elmStored.SelectNodes("Property")
                 prop = Me.GetType().GetProperty(elmValue.GetAttribute("Name"))
                 If Not prop Is Nothing AndAlso prop.CanWrite Then

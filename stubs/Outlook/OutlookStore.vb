@@ -8,7 +8,7 @@
 '     <Profile Name="Outlook" />
 '     <Folder Name="Personal Folders" EntryID="..." StoreID="..." DefaultMessageClass="IPM.Note">
 '       <Folder Name="Contacts" EntryID="..." StoreID="..." DefaultMessageClass="IPM.Contact">
-'         <ContactItem EntryID="...">
+'         <ContactItem EntryID="..." LastModificationTime="2026-03-02T10:00:00.0000000+01:00">
 '           <Property Name="FirstName" Value="Ann" />
 '           <UserProperty Name="Region" Type="1" Value="North" />
 '         </ContactItem>
