@@ -7,29 +7,11 @@ Imports ACT_To_Outlook_Pro_2007_Edition
 Public Class ConvertContactsTests
     Inherits ProgramTest
 
-    ''' <summary>A click on a control of the main window, wherever its tab page is.</summary>
-    Private Sub Click(control As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>The user picks the Outlook folder "Contacts" as the contact folder.</summary>
     Private Sub Start_With_Contact_Folder(user As String, password As String)
         Start_As_User(user, password)
         Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Contacts")
         Click(Main.PictureBox1)
-    End Sub
-
-    ''' <summary>Process on the main window, Process Users on the preview screen, then Close; the
-    ''' dialog answers go to the dialogs the conversion opens.</summary>
-    Private Sub Process_Users(ParamArray dialogAnswers As Object())
-        Answers.Enqueue(New Action(Of Form)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                                        Find_Button(f, "Process Users").PerformClick()
-                                                                                        f.Close()
-                                                                                    End Sub))))
-        For Each answer In dialogAnswers
-            Answers.Enqueue(answer)
-        Next
-        Main.Button6.PerformClick()
     End Sub
 
     Private Shared Function Status_Lines() As String()

@@ -46,9 +46,7 @@ Public Class MendsTests
         frm.txtNotesHeading.Text = "Notes:"
         frm.txtHistoryHeading.Text = "History:"
         frm.chkEnablePrivateActivities.Checked = True
-        Answers.Enqueue(New Action(Of Form)(Sub(f) DirectCast(f.Controls.Find("Button1", True)(0), Button).PerformClick()))
-        Answers.Enqueue("Close")
-        frm.Button6.PerformClick()
+        Process_Users()
 
         Assert.IsTrue(GlobalVariables.User_Database_Settings(0).bolIncludePrivateActivities)
         Database_Access_Routines.Retrieve_Database_Settings_To_Memory()

@@ -122,9 +122,23 @@ Public MustInherit Class ProgramTest
         Main.txtACTUserPassword.Text = password
     End Sub
 
+    ''' <summary>Process on the main window, Process Users on the preview screen, then Close; the
+    ''' dialog answers go to the dialogs the conversion opens.</summary>
+    Protected Sub Process_Users(ParamArray dialogAnswers As Object())
+        Answers.Enqueue(New Action(Of Form)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                                        Find_Button(f, "Process Users").PerformClick()
+                                                                                        f.Close()
+                                                                                    End Sub))))
+        For Each answer In dialogAnswers
+            Answers.Enqueue(answer)
+        Next
+        Main.Button6.PerformClick()
+    End Sub
+
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
         Answering.RemoveAll(Function(f) f.IsDisposed OrElse Not f.Visible)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+        ' The dialog in front is the one opened last.
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If Not f.Modal OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
             Answerer.Stop()
             Answering.Add(f)
