@@ -399,8 +399,6 @@ L0:
         Call Add_Field_Match_To_Database("TBL_CONTACT.REFERREDBY", "ReferredBy", rstMyFieldsMatch, "s", False)
         Call Add_Field_Match_To_Database("TBL_CONTACT.CATEGORY", "Profession", rstMyFieldsMatch, "s", False)
 
-        Call Add_Field_Match_To_Database("TBL_CONTACT.BUSINESS_EMAIL", "Email1Address", rstMyFieldsMatch, "s", False)
-        Call Add_Field_Match_To_Database("TBL_CONTACT.PERSONAL_EMAIL", "Email2Address", rstMyFieldsMatch, "s", False)
         Call Add_Field_Match_To_Database("TBL_CONTACT.INSTANTMSGID", "IMAddress", rstMyFieldsMatch, "s", False)
 
         rstMyFieldsMatch.Close()

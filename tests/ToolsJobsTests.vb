@@ -1,0 +1,178 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Xml.Linq
+Imports ACT_To_Outlook_Pro_2007_Edition
+
+''' <summary>The field mapping buttons, the Tools and Registration menus and Help > About.</summary>
+Public Class ToolsJobsTests
+    Inherits ProgramTest
+
+#Region "Helpers"
+    ''' <summary>An Outlook store with the profiles "Outlook" and "Sales": Contacts holds Ann Berg (user
+    ''' fields Region, text, and Visited, date) and Cole; Calendar and Tasks one item each; Team (Lee's
+    ''' contacts) one item; Export is empty.</summary>
+    Private Sub Write_Store()
+        File.WriteAllText(WorkDir & "OutlookStore.xml",
+            "<OutlookStore><Profile Name='Outlook' /><Profile Name='Sales' />" &
+            "<Folder Name='Personal Folders' EntryID='ROOT' StoreID='S1' DefaultMessageClass='IPM.Note'>" &
+            "<Folder Name='Contacts' EntryID='CONTACTS' StoreID='S1' DefaultMessageClass='IPM.Contact'>" &
+            "<ContactItem EntryID='C1'><Property Name='FirstName' Value='Ann' /><Property Name='LastName' Value='Berg' />" &
+            "<UserProperty Name='Region' Type='1' /><UserProperty Name='Visited' Type='5' /></ContactItem>" &
+            "<ContactItem EntryID='C2'><Property Name='LastName' Value='Cole' /></ContactItem></Folder>" &
+            "<Folder Name='Calendar' EntryID='CAL' StoreID='S1' DefaultMessageClass='IPM.Appointment'><ContactItem EntryID='C3' /></Folder>" &
+            "<Folder Name='Tasks' EntryID='TASKS' StoreID='S1' DefaultMessageClass='IPM.Task'><ContactItem EntryID='C4' /></Folder>" &
+            "<Folder Name='Team' EntryID='TEAM' StoreID='S1' DefaultMessageClass='IPM.Contact'><ContactItem EntryID='C5' /></Folder>" &
+            "<Folder Name='Export' EntryID='EXPORT' StoreID='S1' DefaultMessageClass='IPM.Note' /></Folder></OutlookStore>")
+    End Sub
+
+    ''' <summary>The folder at the path under Personal Folders ("Export\Tasks") in the store file.</summary>
+    Private Function Store_Folder(strPath As String) As XElement
+        Dim elmFolder = XDocument.Load(WorkDir & "OutlookStore.xml").Root.Elements("Folder").First()
+        For Each strName In strPath.Split("\"c)
+            elmFolder = elmFolder?.Elements("Folder").FirstOrDefault(Function(e) e.@Name = strName)
+        Next
+        Return elmFolder
+    End Function
+
+    Private Function Field_Item(strFieldNumber As String) As ListViewItem
+        Return Main.ListFieldsToConvert.Items.Cast(Of ListViewItem).First(Function(i) i.Tag = "-:::-" & strFieldNumber & "-:::-")
+    End Function
+
+    ''' <summary>The values of one column of a table of the settings database.</summary>
+    Private Function Column(strTable As String, strColumn As String) As List(Of Object)
+        Dim rstRecords As New ADODB.Recordset
+        Column = New List(Of Object)
+        Database_Access_Routines.Open_Records(strTable, 3, "test", rstRecords)
+        Do Until rstRecords.EOF
+            Column.Add(rstRecords.Fields(strColumn).Value)
+            rstRecords.MoveNext()
+        Loop
+        rstRecords.Close()
+    End Function
+
+    Private Sub Add_Row(strTable As String, strKeyColumn As String)
+        Dim rstRecords As New ADODB.Recordset
+        Database_Access_Routines.Open_Records(strTable, 3, "test", rstRecords)
+        rstRecords.AddNew()
+        rstRecords.Fields(strKeyColumn).Value = "X"
+        rstRecords.Update()
+        rstRecords.Close()
+    End Sub
+
+    ''' <summary>The dialog in front: the modal form shown last (a message box over a modal form).</summary>
+    Private Shared Function Top_Dialog() As Form
+        Return Application.OpenForms.Cast(Of Form).Last(Function(f) f.Modal AndAlso f.Visible)
+    End Function
+
+    ''' <summary>Puts an answer back in front of the others: its dialog is not up yet (the answerer also
+    ''' runs while the program pumps messages with DoEvents).</summary>
+    Private Sub Answer_Later(actAnswer As Action(Of Form))
+        Dim lstRest = Answers.ToList()
+        Answers.Clear()
+        Answers.Enqueue(actAnswer)
+        lstRest.ForEach(AddressOf Answers.Enqueue)
+    End Sub
+
+    ''' <summary>An answer that presses a button of the message box in front and logs its message.</summary>
+    Private Function Press(strText As String) As Action(Of Form)
+        Dim actPress As Action(Of Form) = Nothing
+        actPress = Sub(f)
+                       Dim frmTop = Top_Dialog()
+                       Dim strMessage = TryCast(frmTop.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(frmTop), String)
+                       If strMessage Is Nothing Then Answer_Later(actPress) : Return
+                       If frmTop IsNot f Then Dialogs.Add(frmTop.Text & ": " & strMessage)
+                       Find_Button(frmTop, strText).PerformClick()
+                   End Sub
+        Return actPress
+    End Function
+
+    ''' <summary>An answer that uses the modal form of type T in front (once funReady says so) after the
+    ''' answerer has let go of it, so the dialogs it opens are answered by the next answers.</summary>
+    Private Function Use(Of T As Form)(actUse As Action(Of T), Optional funReady As Func(Of T, Boolean) = Nothing) As Action(Of Form)
+        Dim actAnswer As Action(Of Form) = Nothing
+        actAnswer = Sub(f)
+                        Dim frmTop = TryCast(Top_Dialog(), T)
+                        If frmTop Is Nothing OrElse (funReady IsNot Nothing AndAlso Not funReady(frmTop)) Then Answer_Later(actAnswer) : Return
+                        frmTop.BeginInvoke(Sub() actUse(frmTop))
+                    End Sub
+        Return actAnswer
+    End Function
+#End Region
+
+#Region "Field mapping"
+    <Test> Public Sub Unmapped_Field_Stays_Unmapped_After_Restart()
+        Dim frm = Start_Program()
+        Show_Tab_Of(frm.ListFieldsToConvert)
+        Field_Item("TBL_CONTACT.BUSINESS_EMAIL").Selected = True
+        Click(frm.ListFieldsToConvert)
+        frm.UnsetACTFieldMatch.PerformClick()
+
+        CollectionAssert.DoesNotContain(Column("Field_Match", "ACT_Field_Number"), "TBL_CONTACT.BUSINESS_EMAIL")
+        Start_Program()
+        Assert.AreEqual("", Field_Item("TBL_CONTACT.BUSINESS_EMAIL").SubItems(2).Text)
+        Assert.AreEqual("FullName", Field_Item("TBL_CONTACT.FULLNAME").SubItems(2).Text)
+    End Sub
+
+    <Test> Public Sub Outlook_User_Field_Is_Checked_Added_And_Removed()
+        Dim frm = Start_Program()
+        Show_Tab_Of(frm.ListNewOutlookFields)
+        frm.AddProperty.PerformClick()
+        Dim frmAdd = Application.OpenForms.OfType(Of frmAddOutlookUserProperty).Single()
+        Dialogs.Clear()
+        For Each strName In {"", "Sales_Region", "hobby", "Region", "Region"}
+            frmAdd.txtOutlookUserField.Text = strName
+            frmAdd.CreateUserfield.PerformClick()
+        Next
+
+        Assert.That(Dialogs.Count = 4 AndAlso Dialogs(0).Contains("may not have a [, ], _, or #") AndAlso Dialogs(1).Contains("already exists") AndAlso
+                    Dialogs(2).Contains("Field Region added to Outlook User fields.") AndAlso Dialogs(3).Contains("already exists"), String.Join(" | ", Dialogs))
+        Assert.AreEqual({"Region"}, Column("Outlook_Fields", "Outlook_Field"))
+        Assert.AreEqual(1, Settings_Value("Outlook_Fields", "Outlook_Field", "Region", "Outlook_Field_Type"))
+        Dim region = frm.ListNewOutlookFields.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Region")
+
+        frm.ListNewOutlookFields.SelectedItems.Clear()
+        region.Selected = True
+        Answers.Enqueue("Yes")
+        frm.RemoveProperty.PerformClick()
+        Assert.IsEmpty(Column("Outlook_Fields", "Outlook_Field"))
+        Assert.IsFalse(frm.ListNewOutlookFields.Items.Contains(region))
+    End Sub
+
+    <Test> Public Sub Retrieve_Adds_The_User_Fields_Of_An_Outlook_Contact()
+        Write_Store()
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Contacts")
+        Dim frm = Start_Program()
+        Show_Tab_Of(frm.ListNewOutlookFields)
+        Answers.Enqueue(Press("OK"))
+        ' Load lists the folder's contacts with DoEvents; the contact is picked once it is done.
+        Answers.Enqueue(Use(Of frmRetrieveUserFields)(Sub(r)
+                                                          r.ListNewContacts.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Berg").Selected = True
+                                                          Click(r.ListNewContacts)
+                                                          r.RetrieveUserFields.PerformClick()
+                                                      End Sub, Function(r) r.StatusBar1.Panels(1).Text.StartsWith("Contact Folder")))
+        frm.RetrieveProperty.PerformClick()
+
+        Assert.AreEqual({1, 5}, {"Region", "Visited"}.Select(Function(s) Settings_Value("Outlook_Fields", "Outlook_Field", s, "Outlook_Field_Type")))
+        Assert.AreEqual({"s", "d"}, {"Region", "Visited"}.Select(Function(s) frm.ListNewOutlookFields.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = s).SubItems(1).Text))
+    End Sub
+
+    <Test> Public Sub Quick_Custom_Map_Maps_Unmapped_Fields_And_Reset_Restores_The_Defaults()
+        Dim frm = Start_Program()
+        Show_Tab_Of(frm.ListFieldsToConvert)
+        Answers.Enqueue("Yes")
+        frm.QuickCustomMap.PerformClick()
+
+        Assert.AreEqual({"Phone-Extension", "Birthday", "User1", ""}, {"BUSINESS_PHONE_EXT", "BIRTHDATE", "USER1", "BUSINESS_LINE2"}.Select(Function(s) Field_Item("TBL_CONTACT." & s).SubItems(2).Text))
+        Assert.AreEqual(1, Settings_Value("Outlook_Fields", "Outlook_Field", "Phone-Extension", "Outlook_Field_Type"))
+        Assert.AreEqual("Phone-Extension", Settings_Value("Field_Match", "ACT_Field_Number", "TBL_CONTACT.BUSINESS_PHONE_EXT", "Outlook_Field_Name"))
+        Assert.IsTrue(Settings_Value("Field_Match", "ACT_Field_Number", "TBL_CONTACT.BUSINESS_PHONE_EXT", "Outlook_User_Defined_Field"))
+
+        Answers.Enqueue("Yes")
+        frm.ResetFieldList.PerformClick()
+        Assert.AreEqual({"", "", "FullName"}, {"BUSINESS_PHONE_EXT", "USER1", "FULLNAME"}.Select(Function(s) Field_Item("TBL_CONTACT." & s).SubItems(2).Text))
+        CollectionAssert.DoesNotContain(Column("Field_Match", "ACT_Field_Number"), "TBL_CONTACT.BUSINESS_PHONE_EXT")
+        Assert.AreEqual("FullName", Settings_Value("Field_Match", "ACT_Field_Number", "TBL_CONTACT.FULLNAME", "Outlook_Field_Name"))
+    End Sub
+#End Region
+
+End Class
