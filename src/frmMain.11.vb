@@ -682,6 +682,10 @@ Local_Error:
         myLogin = ACT_Login_With_Username_And_Password("Enter Username Here", "Enter Password Here", txtDatabase.Text)
 
         If myLogin.bolLoginSuccess = True Then
+            txtAdminUsername.Text = myLogin.strUsername
+            txtAdminPassword.Text = myLogin.strPassword
+            ACT_Admin_Username = myLogin.strUsername
+            ACT_Admin_Password = myLogin.strPassword
             MsgBox("Succeeded to re-open")
             Initialize_Database_Fields()
         Else

@@ -175,4 +175,130 @@ Public Class ToolsJobsTests
     End Sub
 #End Region
 
+#Region "Tools"
+    <Test> Public Sub Outlook_Clean_Empties_The_Checked_Users_Folders_And_Sync_Tables()
+        Write_Store()
+        Dim frm = Start_Program()
+        Select_User("Pat Sales")
+        Select_User("Lee Support")
+        For Each strSetting In {"Contact_Folder_EntryID=CONTACTS", "Calendar_Folder_EntryID=CAL", "Todo_Folder_EntryID=TASKS", "User_Contacts_Database=SyncContacts_User2",
+                                "User_History_Database=History_List2", "User_Activities_Database=User2_Activities", "User_Tasks_Database=User2_Tasks"}
+            Settings_Value("Users", "UserName", "Pat Sales", strSetting.Split("="c)(0), strSetting.Split("="c)(1))
+        Next
+        Settings_Value("Users", "UserName", "Lee Support", "Contact_Folder_EntryID", "TEAM")
+        Settings_Value("Users", "UserName", "Lee Support", "User_Contacts_Database", "SyncContacts_User3")
+        For Each strTable In {"SyncContacts_User2", "User2_Activities", "User2_Tasks", "SyncContacts_User3"}
+            Add_Row(strTable, "ACT_Item_ID")
+        Next
+        Add_Row("History_List2", "ACT_Unique_ID")
+        GlobalVariables.bolValidLicense = True
+        Answers.Enqueue(Use(Of frmOutlookClean)(Sub(c)
+                                                    c.chkCleanContacts.Checked = True
+                                                    c.chkCleanTasks.Checked = True
+                                                    For Each item As ListViewItem In c.ListUsers.Items
+                                                        item.Checked = item.SubItems(1).Text = "Pat Sales"
+                                                    Next
+                                                    c.CleanAllItems.PerformClick()
+                                                End Sub))
+        Answers.Enqueue(Use(Of frmOutlookCleanConfirmation)(Sub(c) c.Button1.PerformClick()))
+        Answers.Enqueue(Press("OK"))
+        frm.MenuItem4.PerformClick()
+
+        Assert.That(Dialogs, Has.Some.EndsWith("Outlook Cleaning Done."))
+        Assert.AreEqual({0, 0, 0, 1}, {"Contacts", "Calendar", "Tasks", "Team"}.Select(Function(s) Store_Folder(s).Elements("ContactItem").Count()))
+        Assert.AreEqual({0, 0, 0, 0, 1}, {"SyncContacts_User2", "History_List2", "User2_Activities", "User2_Tasks", "SyncContacts_User3"}.Select(Function(s) Column(s, If(s.StartsWith("History"), "ACT_Unique_ID", "ACT_Item_ID")).Count))
+    End Sub
+
+    <Test> Public Sub Refresh_Users_Lists_A_User_Added_To_The_ACT_Database()
+        Dim frm = Start_Program()
+        GlobalVariables.bolValidLicense = True
+        File.WriteAllText(PadPath, File.ReadAllText(PadPath).Replace("<users>", "<users><user login='Sam New' password='' contact='d0000000-0000-4000-8000-000000000001'/>").Replace(
+            "<contacts>", "<contacts><contact id='d0000000-0000-4000-8000-000000000001' recordManager='Sam New'><value field='TBL_CONTACT.FULLNAME'>Sam New</value></contact>"))
+        frm.MenuItem11.PerformClick()
+
+        Assert.That(Dialogs, Has.Some.EndsWith("User list has been refreshed."))
+        Assert.AreEqual("-:::-4-:::-d0000000-0000-4000-8000-000000000001-:::-", frm.ListUsers.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Sam New").Tag)
+    End Sub
+
+    <Test> Public Sub Changed_Administration_Login_Is_The_One_Used_Afterwards()
+        Dim frm = Start_Program()
+        GlobalVariables.bolValidLicense = True
+        Answers.Enqueue("Yes")
+        Answers.Enqueue(New Action(Of Form)(Sub(f)
+                                                Dim frmLogin = DirectCast(f, frmValidateUser)
+                                                frmLogin.txtUsername.Text = "Lee Support"
+                                                frmLogin.txtPassword.Text = "support"
+                                                frmLogin.OK.PerformClick()
+                                            End Sub))
+        frm.MenuItem12.PerformClick()
+        Assert.That(Dialogs, Has.Some.EndsWith("Succeeded to re-open"))
+        Assert.AreEqual("Lee Support", frm.txtAdminUsername.Text)
+
+        ' The old admin login no longer works: the next logon of Refresh Users asks for none.
+        File.WriteAllText(PadPath, File.ReadAllText(PadPath).Replace("password=""admin""", "password=""changed"""))
+        Dialogs.Clear()
+        frm.MenuItem11.PerformClick()
+        Assert.That(Dialogs, Has.None.Contains("frmValidateUser"))
+        Assert.That(Dialogs, Has.Some.EndsWith("User list has been refreshed."))
+    End Sub
+
+    <Test> Public Sub Outlook_Profile_Is_Tested_And_Saved()
+        Write_Store()
+        Dim frm = Start_Program()
+        GlobalVariables.bolValidLicense = True
+        Dim lstShown As New List(Of String)
+        Answers.Enqueue(Use(Of frmEnterProfile)(Sub(p)
+                                                    For Each strProfile In {"Nobody", "Sales"}
+                                                        p.txtProfileName.Text = strProfile
+                                                        p.Test_Profile.PerformClick()
+                                                        lstShown.Add(frm.txtOutlookProfileName.Text)
+                                                    Next
+                                                    p.txtProfileName.Text = "Other"
+                                                    p.txtProfilePassword.Text = "secret"
+                                                    p.Save_Profile.PerformClick()
+                                                    p.Close()
+                                                End Sub))
+        For i = 1 To 5
+            Answers.Enqueue(Press("OK"))
+        Next
+        frm.MenuItem13.PerformClick()
+
+        Assert.AreEqual({"", "Sales"}, lstShown)
+        Assert.That(Dialogs, Has.Some.Contains("Error on logon to profile: Nobody"))
+        Assert.That(Dialogs, Has.Some.EndsWith("Login into Outlook Failed."))
+        Assert.That(Dialogs, Has.Some.EndsWith("Login into Outlook Succeeded."))
+        Assert.AreEqual({"Other", "secret"}, {frm.txtOutlookProfileName.Text, frm.txtOutlookProfilePassword.Text})
+        Assert.IsTrue(frm.bolDatabaseSettingsChanged)
+    End Sub
+
+    <Test> Public Sub Folder_Tree_Is_Created_And_Mapped_For_Every_User(<Values(1, 2, 3)> iLayout As Integer)
+        Write_Store()
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Personal Folders\Export")
+        Dim frm = Start_Program()
+        Select_User("Pat Sales")
+        Select_User("Lee Support")
+        GlobalVariables.bolValidLicense = True
+        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t)
+                                                        Click({t.Label3, t.Label4, t.Label2}(iLayout - 1))
+                                                        t.NextAction.PerformClick()
+                                                    End Sub))
+        Answers.Enqueue(Press("OK"))
+        frm.MenuItem2.PerformClick()
+
+        Assert.That(Dialogs, Has.Some.EndsWith("Successfully created and mapped the folders."))
+        Dim strUsers = {"Chris Admin", "Pat Sales", "Lee Support"}
+        For n = 1 To 3
+            Dim strUser = strUsers(n - 1)
+            Dim strCalendar = If(iLayout = 3, "Export\Calendar\" & strUser, "Export\Calendar")
+            Dim strTasks = If(iLayout >= 2, "Export\Tasks\" & strUser, "Export\Tasks")
+            Assert.AreEqual({Store_Folder("Export\Contacts").@EntryID, "SyncContacts_User1", "History_List1",
+                             Store_Folder(strCalendar).@EntryID, "User" & If(iLayout = 3, n, 1) & "_Activities",
+                             Store_Folder(strTasks).@EntryID, "User" & If(iLayout >= 2, n, 1) & "_Tasks"},
+                            {"Contact_Folder_EntryID", "User_Contacts_Database", "User_History_Database", "Calendar_Folder_EntryID", "User_Activities_Database",
+                             "Todo_Folder_EntryID", "User_Tasks_Database"}.Select(Function(s) Settings_Value("Users", "UserName", strUser, s)), strUser)
+        Next
+        Assert.AreEqual({"IPM.Contact", "IPM.Appointment", "IPM.Task"}, {"Contacts", "Calendar", "Tasks"}.Select(Function(s) Store_Folder("Export\" & s).@DefaultMessageClass))
+    End Sub
+#End Region
+
 End Class
