@@ -301,4 +301,48 @@ Public Class ToolsJobsTests
     End Sub
 #End Region
 
+#Region "Licence and About"
+    <Test> Public Sub Licence_Stays_Refused_And_Checked_Jobs_Say_It_Has_Expired()
+        Dim frm = Start_Program()
+        Dialogs.Clear()
+        For Each mnuActivate In {frm.MenuItem44, frm.MenuItem34, frm.MenuItem35, frm.MenuItem36, frm.MenuItem45, frm.MenuItem37, frm.MenuItem38, frm.MenuItem39}
+            mnuActivate.PerformClick()
+        Next
+        Assert.That(Dialogs, Has.Exactly(6).EndsWith("No licence can be granted: the licence server is not available."))
+        Assert.That(Dialogs, Has.Exactly(2).Contains("ONLY work with databases with 1 user or less"))
+        Assert.IsFalse(GlobalVariables.bolValidLicense)
+        Assert.AreEqual(1000, GlobalVariables.iMaxNumberOfUsers)
+        Assert.IsNull(Common_GLobals.Our_License_Manager.UserRegistry5)
+        Assert.IsTrue(frm.mnuRegistration.Visible)
+
+        Dialogs.Clear()
+        For Each mnuTool In {frm.MenuItem4, frm.MenuItem11, frm.MenuItem12, frm.MenuItem13}
+            mnuTool.PerformClick()
+        Next
+        For Each ctlJob As Control In {frm.Button6, frm.ViewButton, frm.PictureBox1, frm.PictureBox2, frm.PictureBox4}
+            Show_Tab_Of(ctlJob)
+            Click(ctlJob)
+        Next
+        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t) t.NextAction.PerformClick()))
+        Answers.Enqueue(Press("OK"))
+        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t) t.Close()))
+        frm.MenuItem2.PerformClick()
+
+        Dim lstMessages = Dialogs.Where(Function(s) Not s.EndsWith("frmSelectTreeFormat")).ToList()
+        Assert.That(lstMessages.Count = 10 AndAlso lstMessages.All(Function(s) s Like "*icense has*expired*"), String.Join(" | ", lstMessages))
+        Assert.AreEqual({frm}, Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible))
+        Assert.IsFalse(File.Exists(WorkDir & "OutlookStore.xml"))
+    End Sub
+
+    <Test> Public Sub About_Shows_The_Version_A_Serial_Number_And_The_User_Limit()
+        Dim frm = Start_Program()
+        frm.mnuAboutACT2OPro.PerformClick()
+
+        Dim frmShown = frmAbout.DefInstance
+        Assert.IsTrue(frmShown.Visible)
+        Assert.AreEqual(FileVersionInfo.GetVersionInfo(GetType(frmMain).Assembly.Location).FileVersion, frmShown.txtVersionNumber.Text)
+        Assert.That(frmShown.txtSerialNumber.Text, Does.Match("^\d{5}-\d{4}-\d{4}-\d{4}$"))
+        Assert.AreEqual("1000", frmShown.txtMaxUsers.Text)
+    End Sub
+#End Region
 End Class
