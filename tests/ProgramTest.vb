@@ -18,8 +18,7 @@ Public MustInherit Class ProgramTest
     ''' <summary>The title and text of every modal dialog answered.</summary>
     Protected Dialogs As New List(Of String)
     Private WithEvents Answerer As Timer
-    ''' <summary>The dialogs answered and still open. An answer that opens further dialogs (Process
-    ''' Users) posts its click with BeginInvoke, so they are answered while it runs.</summary>
+    ''' <summary>The dialogs answered and still open.</summary>
     Private Answering As New List(Of Form)
 
     <SetUp> Public Sub PrepareHome()
@@ -125,33 +124,34 @@ Public MustInherit Class ProgramTest
     ''' <summary>Process on the main window, Process Users on the preview screen, then Close; the
     ''' dialog answers go to the dialogs the conversion opens.</summary>
     Protected Sub Process_Users(ParamArray dialogAnswers As Object())
-        Answers.Enqueue(New Action(Of Form)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                                        Find_Button(f, "Process Users").PerformClick()
-                                                                                        f.Close()
-                                                                                    End Sub))))
+        Answers.Enqueue(New Action(Of Form)(Sub(f)
+                                                Find_Button(f, "Process Users").PerformClick()
+                                                f.Close()
+                                            End Sub))
         For Each answer In dialogAnswers
             Answers.Enqueue(answer)
         Next
         Main.Button6.PerformClick()
     End Sub
 
+    ''' <summary>Answers the dialog in front (the one opened last) once. The answer is posted, so the
+    ''' dialogs it opens in turn are answered while it runs.</summary>
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
         Answering.RemoveAll(Function(f) f.IsDisposed OrElse Not f.Visible)
-        ' The dialog in front is the one opened last.
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If Not f.Modal OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
-            Answerer.Stop()
             Answering.Add(f)
             Dim text = TryCast(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), String)
             Dialogs.Add(f.Text & ": " & If(text, f.Name))
             Dim answer As Object = If(Answers.Count > 0, Answers.Dequeue(), "OK")
-            If TypeOf answer Is Action(Of Form) Then
-                DirectCast(answer, Action(Of Form))(f)
-            Else
-                Dim button = Find_Button(f, CStr(answer))
-                If button IsNot Nothing Then button.PerformClick() Else f.Close()
-            End If
-            Answerer.Start()
+            f.BeginInvoke(New MethodInvoker(Sub()
+                                                If TypeOf answer Is Action(Of Form) Then
+                                                    DirectCast(answer, Action(Of Form))(f)
+                                                Else
+                                                    Dim button = Find_Button(f, CStr(answer))
+                                                    If button IsNot Nothing Then button.PerformClick() Else f.Close()
+                                                End If
+                                            End Sub))
             Exit For
         Next
     End Sub

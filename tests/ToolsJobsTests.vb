@@ -59,41 +59,12 @@ Public Class ToolsJobsTests
         rstRecords.Close()
     End Sub
 
-    ''' <summary>The dialog in front: the modal form shown last (a message box over a modal form).</summary>
-    Private Shared Function Top_Dialog() As Form
-        Return Application.OpenForms.Cast(Of Form).Last(Function(f) f.Modal AndAlso f.Visible)
-    End Function
-
-    ''' <summary>Puts an answer back in front of the others: its dialog is not up yet (the answerer also
-    ''' runs while the program pumps messages with DoEvents).</summary>
-    Private Sub Answer_Later(actAnswer As Action(Of Form))
-        Dim lstRest = Answers.ToList()
-        Answers.Clear()
-        Answers.Enqueue(actAnswer)
-        lstRest.ForEach(AddressOf Answers.Enqueue)
-    End Sub
-
-    ''' <summary>An answer that presses a button of the message box in front and logs its message.</summary>
-    Private Function Press(strText As String) As Action(Of Form)
-        Dim actPress As Action(Of Form) = Nothing
-        actPress = Sub(f)
-                       Dim frmTop = Top_Dialog()
-                       Dim strMessage = TryCast(frmTop.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(frmTop), String)
-                       If strMessage Is Nothing Then Answer_Later(actPress) : Return
-                       If frmTop IsNot f Then Dialogs.Add(frmTop.Text & ": " & strMessage)
-                       Find_Button(frmTop, strText).PerformClick()
-                   End Sub
-        Return actPress
-    End Function
-
-    ''' <summary>An answer that uses the modal form of type T in front (once funReady says so) after the
-    ''' answerer has let go of it, so the dialogs it opens are answered by the next answers.</summary>
+    ''' <summary>An answer that uses the dialog, of type T, once funReady says so.</summary>
     Private Function Use(Of T As Form)(actUse As Action(Of T), Optional funReady As Func(Of T, Boolean) = Nothing) As Action(Of Form)
         Dim actAnswer As Action(Of Form) = Nothing
         actAnswer = Sub(f)
-                        Dim frmTop = TryCast(Top_Dialog(), T)
-                        If frmTop Is Nothing OrElse (funReady IsNot Nothing AndAlso Not funReady(frmTop)) Then Answer_Later(actAnswer) : Return
-                        frmTop.BeginInvoke(Sub() actUse(frmTop))
+                        If funReady IsNot Nothing AndAlso Not funReady(DirectCast(f, T)) Then f.BeginInvoke(New MethodInvoker(Sub() actAnswer(f))) : Return
+                        actUse(DirectCast(f, T))
                     End Sub
         Return actAnswer
     End Function
@@ -143,7 +114,7 @@ Public Class ToolsJobsTests
         Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Contacts")
         Dim frm = Start_Program()
         Show_Tab_Of(frm.ListNewOutlookFields)
-        Answers.Enqueue(Press("OK"))
+        Answers.Enqueue("OK")
         ' Load lists the folder's contacts with DoEvents; the contact is picked once it is done.
         Answers.Enqueue(Use(Of frmRetrieveUserFields)(Sub(r)
                                                           r.ListNewContacts.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Berg").Selected = True
@@ -201,7 +172,7 @@ Public Class ToolsJobsTests
                                                     c.CleanAllItems.PerformClick()
                                                 End Sub))
         Answers.Enqueue(Use(Of frmOutlookCleanConfirmation)(Sub(c) c.Button1.PerformClick()))
-        Answers.Enqueue(Press("OK"))
+        Answers.Enqueue("OK")
         frm.MenuItem4.PerformClick()
 
         Assert.That(Dialogs, Has.Some.EndsWith("Outlook Cleaning Done."))
@@ -259,7 +230,7 @@ Public Class ToolsJobsTests
                                                     p.Close()
                                                 End Sub))
         For i = 1 To 5
-            Answers.Enqueue(Press("OK"))
+            Answers.Enqueue("OK")
         Next
         frm.MenuItem13.PerformClick()
 
@@ -282,7 +253,7 @@ Public Class ToolsJobsTests
                                                         Click({t.Label3, t.Label4, t.Label2}(iLayout - 1))
                                                         t.NextAction.PerformClick()
                                                     End Sub))
-        Answers.Enqueue(Press("OK"))
+        Answers.Enqueue("OK")
         frm.MenuItem2.PerformClick()
 
         Assert.That(Dialogs, Has.Some.EndsWith("Successfully created and mapped the folders."))
@@ -323,9 +294,10 @@ Public Class ToolsJobsTests
             Show_Tab_Of(ctlJob)
             Click(ctlJob)
         Next
-        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t) t.NextAction.PerformClick()))
-        Answers.Enqueue(Press("OK"))
-        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t) t.Close()))
+        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t)
+                                                        t.NextAction.PerformClick()
+                                                        t.Close()
+                                                    End Sub))
         frm.MenuItem2.PerformClick()
 
         Dim lstMessages = Dialogs.Where(Function(s) Not s.EndsWith("frmSelectTreeFormat")).ToList()

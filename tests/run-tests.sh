@@ -6,4 +6,4 @@ dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.16.3" -name nunit3-console.exe | head -n 1)
 export HOME=$(mktemp -d) MONO_IOMAP=all
 cd tests/bin/Debug/net48
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" Tests.dll --noresult "$@"
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" Tests.dll --noresult --inprocess "$@"
