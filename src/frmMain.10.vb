@@ -299,8 +299,8 @@ errHandler:
 
         ' The item text is passed as the user name. It is stored only if this user has no row yet.
         Call Display_User_Information(Get_Item_From_Coded_String(Current_User.Tag, 2), Current_User.Text)
-        ' Cleared after the reload because the controls now match the stored row.
-        bolUserSettingsChanged = False
+        ' Set after the reload: the new check state is not stored yet, and is saved with the row.
+        bolUserSettingsChanged = True
 
         Exit Sub
 errHandler:

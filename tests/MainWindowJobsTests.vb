@@ -20,6 +20,33 @@ Public Class MainWindowJobsTests
         Assert.AreEqual(3, frm.ListUsers.Items.Count)
     End Sub
 
+    <Test> Public Sub User_Settings_And_Checks_Are_Saved_When_Another_User_Is_Selected_And_Shown_After_Restart()
+        Dim frm = Start_Program()
+        Select_User("Pat Sales")
+        frm.txtUsernameLogin.Text = "Pat Sales"
+        frm.txtACTUserPassword.Text = "secret"
+        frm.ComboConversionType.SelectedIndex = 3
+        frm.chkConvertAlarms.Checked = True
+        frm.txtCallsTag.Text = "Phone: "
+        frm.txtUserNotes.Text = "Calls on Fridays"
+        Check_User("Lee Support", True)
+        Assert.AreEqual("Lee Support", frm.Current_User.Text)
+        Select_User("Pat Sales")
+
+        Assert.AreEqual("Pat Sales", Settings_Value("Users", "UserName", "Pat Sales", "UsernameLogin"))
+        Assert.AreEqual(3, Settings_Value("Users", "UserName", "Pat Sales", "Conversion_Type"))
+        Assert.AreEqual("Calls on Fridays", Settings_Value("Users", "UserName", "Pat Sales", "User_Notes"))
+        Assert.AreEqual(True, Settings_Value("Users", "UserName", "Lee Support", "Enabled"))
+        frm = Start_Program()
+        Assert.IsTrue(frm.ListUsers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Lee Support").Checked)
+        Select_User("Pat Sales")
+        Assert.AreEqual({"Pat Sales", "secret", "Do Not Process Contacts", "Phone: ", "Calls on Fridays"}, {frm.txtUsernameLogin.Text, frm.txtACTUserPassword.Text, frm.ComboConversionType.Text, frm.txtCallsTag.Text, frm.txtUserNotes.Text})
+        Assert.IsTrue(frm.chkConvertAlarms.Checked)
+        Check_User("Lee Support", False)
+        Select_User("Pat Sales")
+        Assert.AreEqual(False, Settings_Value("Users", "UserName", "Lee Support", "Enabled"))
+    End Sub
+
     <Test> Public Sub Test_Login_With_Right_And_Wrong_Password()
         Dim frm = Start_Program()
         Select_User("Lee Support")
@@ -114,6 +141,12 @@ Public Class MainWindowJobsTests
             Application.DoEvents()
         Next
         Assert.That(Dialogs, Has.Count.EqualTo(2).And.All.EndsWith("You have to select a folder using the pick folder tool."))
+    End Sub
+
+    ''' <summary>Checks or unchecks the user's box in the list, as a click on it does.</summary>
+    Private Sub Check_User(strUserName As String, bolChecked As Boolean)
+        Main.ListUsers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strUserName).Checked = bolChecked
+        Application.DoEvents()
     End Sub
 
     ''' <summary>Clicks a folder picker; the Outlook stand-in's picker answers with the folder.</summary>
