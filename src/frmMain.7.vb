@@ -198,7 +198,7 @@ Partial Friend Class frmMain
             Case "pad"
                 Open_New_ACT_Database_Login_And_Set_All_Fields(OpenFileDialog1.FileName)
                 MsgBox("The software now has to restart.")
-                System.Diagnostics.Process.Start(Home_Directory & "\ACT-To-Outlook-Professional-2007-Edition.exe")
+                System.Diagnostics.Process.Start(Replace(Home_Directory & "\ACT-To-Outlook-Professional-2007-Edition.exe", "\", IO.Path.DirectorySeparatorChar))
 
                 ' The flag is set before Close so the closing handlers can tell a restart from a
                 ' normal exit. End then stops the process at once, so nothing after it runs.

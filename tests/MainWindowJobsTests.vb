@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.IO
 Imports System.Reflection
 Imports ACT_To_Outlook_Pro_2007_Edition
@@ -5,6 +6,37 @@ Imports ACT_To_Outlook_Pro_2007_Edition
 ''' <summary>The other jobs of the main window, each driven as a user does.</summary>
 Public Class MainWindowJobsTests
     Inherits ProgramTest
+
+    <Test> Public Sub Browse_Opens_Another_ACT_Database_Refills_The_Users_And_Restarts()
+        Dim strOther = WorkDir & "Other2007.pad"
+        File.WriteAllText(strOther, File.ReadAllText(PadPath).Replace("Lee Support", "Robin Field"))
+        ' The home folder as the program itself stores it once the user has located the settings.
+        Registry_Routines.Set_Registry_Data(7, WorkDir.TrimEnd("/"c) & "\")
+        Dim program = Start_Program_Process()
+        Try
+            Click_Window(Wait_For_Window("Browse"))
+            Click_Window(Wait_For_Window("Yes"))
+            Wait_For_Window("Open")
+            XDo("type --delay 20 """ & strOther & """")
+            XDo("key Return")
+            Click_Window(Wait_For_Window("OK"))
+            Assert.IsTrue(Has_Exited(program))
+            Wait_For_Window("Continue")
+
+            Assert.AreEqual(strOther, Settings_Value("Database_Setting", Nothing, Nothing, "Database"))
+            Dim rstUsers As New ADODB.Recordset
+            Database_Access_Routines.Open_Records("Users", 3, "test", rstUsers)
+            Dim users As New List(Of String)
+            Do Until rstUsers.EOF
+                users.Add(rstUsers.Fields("UserName").Value & " " & rstUsers.Fields("Conversion_Type").Value & " " & rstUsers.Fields("Tag_Calls_Text").Value)
+                rstUsers.MoveNext()
+            Loop
+            rstUsers.Close()
+            CollectionAssert.AreEquivalent({"Chris Admin 0 Call: ", "Pat Sales 0 Call: ", "Robin Field 0 Call: "}, users)
+        Finally
+            End_Program_Processes()
+        End Try
+    End Sub
 
     <Test> Public Sub Missing_Settings_Database_Is_Located_At_Start()
         Dim strFolder = WorkDir & "located/"
@@ -45,6 +77,51 @@ Public Class MainWindowJobsTests
         Check_User("Lee Support", False)
         Select_User("Pat Sales")
         Assert.AreEqual(False, Settings_Value("Users", "UserName", "Lee Support", "Enabled"))
+    End Sub
+
+    <Test> Public Sub Settings_Changed_On_The_Form_Are_Saved_On_Exit_And_Shown_After_Restart()
+        Dim frm = Start_Program()
+        ' The user's clicks, each with what is typed after it, found in this window: the program's own is laid out alike.
+        Dim steps As New List(Of KeyValuePair(Of Point, String))
+        Dim Locate = Sub(control As Control, pt As Point, strTyped As String)
+                         Show_Tab_Of(control)
+                         steps.Add(New KeyValuePair(Of Point, String)(control.PointToScreen(pt) - New Size(frm.BrowseForDatabase.PointToScreen(Point.Empty)), strTyped))
+                     End Sub
+        Locate(frm.SSTab1, Tab_Centre(frm.SSTab1, 1), Nothing)
+        Locate(frm.TabControl2, Tab_Centre(frm.TabControl2, 1), Nothing)
+        Locate(frm.chkConvertGroupsToCategories, New Point(6, 8), Nothing)
+        Locate(frm.TabControl2, Tab_Centre(frm.TabControl2, 2), Nothing)
+        Locate(frm.chkConvertNotes, New Point(6, 8), Nothing)
+        Locate(frm.TabControl2, Tab_Centre(frm.TabControl2, 3), Nothing)
+        Locate(frm.txtFormToUse, New Point(10, 8), "IPM.Contact.Sales")
+        Locate(frm.SSTab1, Tab_Centre(frm.SSTab1, 0), Nothing)
+        Dim rectPat = frm.ListUsers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Pat Sales").Bounds
+        Locate(frm.ListUsers, New Point(rectPat.Left + 8, rectPat.Top + rectPat.Height \ 2), Nothing)
+        Locate(frm.TabControl1, Tab_Centre(frm.TabControl1, 4), Nothing)
+        Locate(frm.txtUserNotes, New Point(10, 8), "Calls on Fridays")
+        Locate(frm, New Point(16, -SystemInformation.MenuHeight \ 2), Nothing)
+        Locate(frm, New Point(26, SystemInformation.MenuHeight \ 2), Nothing)
+        frm.Hide()
+        Application.DoEvents()
+
+        Dim program = Start_Program_Process()
+        Try
+            Dim strBrowse = Wait_For_Window("Browse")
+            For Each kvStep In steps
+                Click_Window(strBrowse, kvStep.Key)
+                If kvStep.Value IsNot Nothing Then XDo("key ctrl+a") : XDo("type """ & kvStep.Value & """")
+            Next
+            Assert.IsTrue(Has_Exited(program))
+        Finally
+            End_Program_Processes()
+        End Try
+
+        frm = Start_Program()
+        Assert.AreEqual({True, True}, {frm.chkConvertGroupsToCategories.Checked, frm.chkConvertNotes.Checked})
+        Assert.AreEqual("IPM.Contact.Sales", frm.txtFormToUse.Text)
+        Assert.IsTrue(frm.ListUsers.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Pat Sales").Checked)
+        Select_User("Pat Sales")
+        Assert.AreEqual("Calls on Fridays", frm.txtUserNotes.Text)
     End Sub
 
     <Test> Public Sub Test_Login_With_Right_And_Wrong_Password()
@@ -141,6 +218,79 @@ Public Class MainWindowJobsTests
             Application.DoEvents()
         Next
         Assert.That(Dialogs, Has.Count.EqualTo(2).And.All.EndsWith("You have to select a folder using the pick folder tool."))
+    End Sub
+
+    Private Shared Function Tab_Centre(tabs As TabControl, iTab As Integer) As Point
+        Show_Tab_Of(tabs)
+        Dim rect = tabs.GetTabRect(iTab)
+        Return New Point(rect.Left + rect.Width \ 2, rect.Top + rect.Height \ 2)
+    End Function
+
+    ''' <summary>Starts the built program from the home folder as a process of its own (its End ends only
+    ''' that process) and answers its welcome screen; it is driven with xdotool on the tests' display.</summary>
+    Private Function Start_Program_Process() As Process
+        For Each strFile In Directory.GetFiles(TestContext.CurrentContext.TestDirectory)
+            If strFile.EndsWith(".dll") OrElse strFile.EndsWith("Edition.exe") Then File.Copy(strFile, WorkDir & Path.GetFileName(strFile), True)
+        Next
+        Start_Program_Process = Process.Start(New ProcessStartInfo("mono", """" & WorkDir & "ACT-To-Outlook-Professional-2007-Edition.exe""") With {.UseShellExecute = False})
+        Wait_For_Window("Continue")
+        XDo("windowfocus " & Wait_For_Window("ACT-To-Outlook Professional 2007 Edition"))
+        XDo("key Return")
+        Wait_For_Window("Browse")
+        Pause(3000)
+    End Function
+
+    ''' <summary>Ends every program process started from the home folder (the first and any restarted one).</summary>
+    Private Sub End_Program_Processes()
+        For Each strProc In Directory.GetDirectories("/proc")
+            Try
+                Dim strCommand = File.ReadAllText(strProc & "/cmdline")
+                If strCommand.Contains(WorkDir) AndAlso strCommand.Contains("ACT-To-Outlook") Then Process.GetProcessById(CInt(Path.GetFileName(strProc))).Kill()
+            Catch
+            End Try
+        Next
+    End Sub
+
+    Private Shared Function XDo(strArguments As String) As String
+        Dim xdotool = Process.Start(New ProcessStartInfo("xdotool", strArguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Do Until xdotool.WaitForExit(20)
+            Application.DoEvents()
+        Loop
+        XDo = xdotool.StandardOutput.ReadToEnd().Trim()
+    End Function
+
+    ''' <summary>The first shown window of that name (a form's title, a control's text), waited for.</summary>
+    Private Shared Function Wait_For_Window(strName As String) As String
+        For i = 1 To 150
+            Dim strFound = XDo("search --onlyvisible --name ""^" & strName & "$""")
+            If strFound.Length > 0 Then Return strFound.Split(CChar(vbLf))(0)
+            Pause(200)
+        Next
+        Assert.Fail("No window """ & strName & """ was shown.")
+        Return Nothing
+    End Function
+
+    Private Shared Sub Click_Window(strWindow As String, Optional pt As Point = Nothing)
+        If pt.IsEmpty Then pt = New Point(5, 5)
+        XDo("mousemove --window " & strWindow & " -- " & pt.X & " " & pt.Y & " click 1")
+        Pause(700)
+    End Sub
+
+    Private Shared Function Has_Exited(program As Process) As Boolean
+        For i = 1 To 100
+            If program.HasExited Then Return True
+            Pause(200)
+        Next
+        Return False
+    End Function
+
+    ''' <summary>Waits with this process's windows at work: a window thread left blocked upsets the test agent.</summary>
+    Private Shared Sub Pause(iMilliseconds As Integer)
+        Dim dtUntil = Date.Now.AddMilliseconds(iMilliseconds)
+        Do While Date.Now < dtUntil
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Loop
     End Sub
 
     ''' <summary>Checks or unchecks the user's box in the list, as a click on it does.</summary>
