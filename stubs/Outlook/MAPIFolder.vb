@@ -145,14 +145,22 @@ Namespace Outlook
         End Function
 
         ''' <summary>
-        ''' A new contact for this folder. It enters the folder, and gets its EntryID, at its first
-        ''' Save. Only contact items exist in this stand-in: an ItemType given as text is the message
-        ''' class of a custom contact form ("IPM.Contact.Customer"), and item type numbers are not
-        ''' looked at.
+        ''' A new item of the kind the folder holds: an appointment in a calendar (IPM.Appointment),
+        ''' a task in a task folder (IPM.Task), else a contact. It enters the folder, and gets its
+        ''' EntryID, at its first Save. An ItemType given as text is the message class of a custom
+        ''' form ("IPM.Contact.Customer"); item type numbers are not looked at.
         ''' </summary>
         Public Function Add(Optional ByVal ItemType As Object = Nothing) As Object
-            Dim objItem As New ContactItem
+            Dim objItem As OutlookItem
 
+            Select Case elmFolder.GetAttribute("DefaultMessageClass")
+                Case "IPM.Appointment"
+                    objItem = New AppointmentItem
+                Case "IPM.Task"
+                    objItem = New TaskItem
+                Case Else
+                    objItem = New ContactItem
+            End Select
             objItem.elmFolder = elmFolder
             If TypeOf ItemType Is String Then objItem.MessageClass = ItemType
             Add = objItem
