@@ -14,8 +14,9 @@ Module ACT_To_Outlook_Transfer_Modules
 
     ''' <summary>
     ''' Converts the contacts of every user in User_Database_Settings, in order, into the user's
-    ''' Outlook contact folder. A user whose ACT! logon fails is reported and skipped; the Stop
-    ''' picture (bolCancelConversion) ends the run after the current contact.
+    ''' Outlook contact folder, then the user's calls and meetings into the calendar folder and
+    ''' the to-dos into the task folder. A user whose ACT! logon fails is reported and skipped; the
+    ''' Stop picture (bolCancelConversion) ends the run after the current item.
     ''' </summary>
     Public Sub Process_User_Contacts()
         Dim iUser As Integer
@@ -52,10 +53,14 @@ Module ACT_To_Outlook_Transfer_Modules
                     Process_Contacts_Of_User(iUser)
                 End If
 
+                ' The calendar and to-do passes run whatever the contact filter is.
+                Process_Calendar_Of_User(iUser)
+                Process_Tasks_Of_User(iUser)
+
                 strDebug = "PU1005"
                 Current_User_Database_Settings.bolThisUserHasBeenProcessed = True
                 With Current_User_Database_Settings.Statistics
-                    LORVITEC_Status_Handling_Module(Current_User_Database_Settings.strACTUsername & ": contacts added " & .iContactsAdded & ", updated " & .iContactsUpdated & ", removed " & .iContactsRemoved & ", analyzed " & .iTotalContactsAnalyzed, True)
+                    LORVITEC_Status_Handling_Module(Current_User_Database_Settings.strACTUsername & ": contacts added " & .iContactsAdded & ", updated " & .iContactsUpdated & ", removed " & .iContactsRemoved & ", analyzed " & .iTotalContactsAnalyzed & Activity_Statistics_Text(), True)
                 End With
             End If
 
@@ -378,7 +383,7 @@ Convert_Error:
     ''' <summary>
     ''' The Outlook item with that EntryID, or Nothing when it is gone (Outlook raises then).
     ''' </summary>
-    Private Function Find_Outlook_Item(ByVal strEntryID As String, ByVal strStoreID As String) As Object
+    Public Function Find_Outlook_Item(ByVal strEntryID As String, ByVal strStoreID As String) As Object
         On Error Resume Next
         Find_Outlook_Item = gOutlookNamespace.GetItemFromID(strEntryID, strStoreID)
         If Err.Number <> 0 Then Find_Outlook_Item = Nothing

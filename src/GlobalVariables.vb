@@ -972,6 +972,9 @@ Module GlobalVariables
     Public Const olFolderNotes As Integer = 12 '&HC
     Public Const olFolderTasks As Integer = 13 '&HD
     Public Const olFormula As Integer = 18 '&H12
+    Public Const olImportanceHigh As Integer = 2 '&H2
+    Public Const olImportanceLow As Integer = 0 '&H0
+    Public Const olImportanceNormal As Integer = 1 '&H1
     Public Const olJournalItem As Integer = 4 '&H4
     Public Const olKeywords As Integer = 1 '&H1
     Public Const olMailItem As Integer = 43 '&H2B

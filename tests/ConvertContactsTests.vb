@@ -38,7 +38,7 @@ Public Class ConvertContactsTests
         Dim maria = Outlook_Contact("Maria Lopez")
         CollectionAssert.AreEqual({"Purchasing Director", "Apex Industries", "4500 Industrial Parkway", "Sacramento", "(916) 555-0142", "maria.lopez@apex-industries.example", "Davis", "Customer"},
                                   {maria.JobTitle, maria.CompanyName, maria.BusinessAddressStreet, maria.BusinessAddressCity, maria.BusinessTelephoneNumber, maria.Email1Address, maria.HomeAddressCity, maria.Profession})
-        Assert.That(Status_Lines(), Has.Member("Chris Admin: contacts added 8, updated 0, removed 0, analyzed 8"))
+        Assert.That(Status_Lines(), Has.Some.StartsWith("Chris Admin: contacts added 8, updated 0, removed 0, analyzed 8;"))
     End Sub
 
     <Test> Public Sub Later_Runs_Update_Only_Changed_Contacts_And_Remove_Deleted_Ones()
@@ -48,7 +48,7 @@ Public Class ConvertContactsTests
         Dim strMariaEntryID As String = Outlook_Contact("Maria Lopez").EntryID
 
         Process_Users()
-        Assert.That(Status_Lines(), Has.Member("Chris Admin: contacts added 0, updated 0, removed 0, analyzed 8"))
+        Assert.That(Status_Lines(), Has.Some.StartsWith("Chris Admin: contacts added 0, updated 0, removed 0, analyzed 8;"))
 
         Dim doc = XDocument.Load(PadPath)
         Dim maria = doc.Root.Element("contacts").Elements("contact").Single(Function(c) c.@id = "c0000000-0000-4000-8000-000000000004")
@@ -60,7 +60,7 @@ Public Class ConvertContactsTests
         doc.Save(PadPath)
         Process_Users()
 
-        Assert.That(Status_Lines(), Has.Member("Chris Admin: contacts added 0, updated 1, removed 1, analyzed 7"))
+        Assert.That(Status_Lines(), Has.Some.StartsWith("Chris Admin: contacts added 0, updated 1, removed 1, analyzed 7;"))
         Assert.AreEqual("Chief Buyer", Outlook_Contact("Maria Lopez").JobTitle)
         Assert.AreEqual(strMariaEntryID, Outlook_Contact("Maria Lopez").EntryID)
         Assert.AreEqual(7, Outlook_Contacts().Count)
