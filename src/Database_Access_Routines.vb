@@ -867,6 +867,11 @@ Do_Contact_Error:
                 .strHistoryHeading = Check_For_Null(rstRecords.Fields("strFutureString3"))
                 .bolAddNotesOwner = rstRecords.Fields("Add_Notes_Owner").Value
                 .iMaxActivities = rstRecords.Fields("Max_Number_Of_History").Value
+                .bolConvertSalesOpportunities = rstRecords.Fields("bolFutureBoolean2").Value
+                .bolConvertAttachments = rstRecords.Fields("Convert_Attachments").Value
+                .bolIgnoreAttachmentsWithExtension = rstRecords.Fields("Ignore_Attachments_With_Extension").Value
+                .bolIgnoreRecordsWithAttachments = rstRecords.Fields("Ignore_Records_With_Attachments").Value
+                Set_Attachments_Not_To_Include(Check_For_Null(rstRecords.Fields("Ignore_Extensions_Text")))
 
                 ' A Null form name falls back to "Default".
                 If IsDBNull(rstRecords.Fields("Contact_Form_To_Use").Value) = True Then
@@ -1313,6 +1318,29 @@ Set_User_Error:
         MsgBox("Error Set History Bit Array. Error: " & Err.Description)
         Resume Set_User_Error_Exit
 
+    End Sub
+#End Region
+
+#Region "Set_Attachments_Not_To_Include"
+    ''' <summary>
+    ''' Fills Attachments_Not_To_Include from the list of extensions to ignore: extensions
+    ''' separated by spaces or commas, with or without a dot ("exe, .bat vbs"), kept in lower case
+    ''' without the dot.
+    ''' </summary>
+    Sub Set_Attachments_Not_To_Include(ByVal strExtensions As String)
+        Dim strExtension As String
+
+        Total_Attachments_Not_To_Include = 0
+        ReDim Attachments_Not_To_Include(0)
+
+        For Each strExtension In Split(Replace(strExtensions, ",", " "), " ")
+            strExtension = LCase(Trim(strExtension)).TrimStart("."c)
+            If strExtension.Length > 0 Then
+                ReDim Preserve Attachments_Not_To_Include(Total_Attachments_Not_To_Include)
+                Attachments_Not_To_Include(Total_Attachments_Not_To_Include) = strExtension
+                Total_Attachments_Not_To_Include = Total_Attachments_Not_To_Include + 1
+            End If
+        Next
     End Sub
 #End Region
 
