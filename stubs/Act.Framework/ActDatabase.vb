@@ -47,6 +47,7 @@
 '
 ' History type numbers follow the program's HISTORY TYPES list (0 call attempt, 1 call completed,
 ' 5 letter sent, 6 meeting held, 8 to-do done, 13 contact updated / field changed, 16 e-mail sent...).
+' A history entry's attached file is kept in the folder Attachments beside the database file.
 ' A contact's record manager is kept only in its recordManager attribute; the
 ' TBL_CONTACT.RECORDMANAGER field reads it from there (ContactRecord.GetValue). Where the SDK names
 ' a user (a contact's record manager, the user an activity is scheduled for) it gives the ID of the

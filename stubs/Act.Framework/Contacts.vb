@@ -3,6 +3,9 @@
 
 Imports System.Collections
 Imports Act.Framework.Groups
+Imports Act.Framework.Histories
+Imports Act.Framework.Notes
+Imports Act.Framework.Opportunities
 Imports Act.Shared.Collections
 
 Namespace Act.Framework.Contacts
@@ -139,6 +142,27 @@ Namespace Act.Framework.Contacts
         Public ReadOnly Property Groups As GroupList
             Get
                 Return New GroupList(Record.GroupIds.Select(Function(id) New Group(_database.GroupsById(id))))
+            End Get
+        End Property
+
+        ''' <summary>The contact's history entries, in the order of the file.</summary>
+        Public ReadOnly Property Histories As History()
+            Get
+                Return _database.Histories.Where(Function(h) h.ContactId = Record.Id).Select(Function(h) New History(h, _database)).ToArray()
+            End Get
+        End Property
+
+        ''' <summary>The contact's notes, in the order of the file.</summary>
+        Public ReadOnly Property Notes As Note()
+            Get
+                Return _database.Notes.Where(Function(n) n.ContactId = Record.Id).Select(Function(n) New Note(n, _database)).ToArray()
+            End Get
+        End Property
+
+        ''' <summary>The contact's opportunities, in the order of the file.</summary>
+        Public ReadOnly Property Opportunities As Opportunity()
+            Get
+                Return _database.Opportunities.Where(Function(o) o.ContactId = Record.Id).Select(Function(o) New Opportunity(o)).ToArray()
             End Get
         End Property
 

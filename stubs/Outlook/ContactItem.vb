@@ -1,6 +1,7 @@
 ' Part of the stand-in for Microsoft Outlook (a host program the converter drives through
 ' CreateObject("Outlook.Application")). A contact item: the 98 contact fields the converter writes
-' by name (Set_Outlook_Field, Clear_Outlook_Fields), kept in the store when it is saved.
+' by name (Set_Outlook_Field, Clear_Outlook_Fields), its Body and attached files, kept in the store
+' when it is saved.
 Option Strict Off
 Option Explicit On
 
@@ -28,7 +29,18 @@ Namespace Outlook
         Public Property Anniversary As Date = #1/1/4501#
         Public Property AssistantName As String = ""
         Public Property AssistantTelephoneNumber As String = ""
+
+        ''' <summary>
+        ''' The files attached to the contact, kept in the store when the item is saved.
+        ''' </summary>
+        Public ReadOnly Property Attachments() As Attachments
+            Get
+                Attachments = colAttachments
+            End Get
+        End Property
+
         Public Property Birthday As Date = #1/1/4501#
+        Public Property Body As String = ""
         Public Property Business2TelephoneNumber As String = ""
         Public Property BusinessAddress As String = ""
         Public Property BusinessAddressCity As String = ""

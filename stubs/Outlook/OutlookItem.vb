@@ -1,6 +1,7 @@
 ' Part of the stand-in for Microsoft Outlook (a host program the converter drives through
 ' CreateObject("Outlook.Application")). What every item has: EntryID, MessageClass, user
-' properties, Save and Delete. An item's public read/write properties are what the store keeps.
+' properties, Save and Delete. An item's public read/write properties, user properties and attached
+' files are what the store keeps.
 Option Strict Off
 Option Explicit On
 
@@ -17,6 +18,7 @@ Namespace Outlook
         Private strEntryID As String = ""
         Private dtLastModificationTime As Date = Now
         Private colUserProperties As New UserProperties
+        Friend colAttachments As New Attachments
 
         ''' <summary>
         ''' The Outlook object class of the item, for example 40 for a contact.
@@ -91,6 +93,11 @@ Namespace Outlook
                 End If
                 elmItem.AppendChild(elmValue)
             Next
+            For Each strSource As String In colAttachments.lstSources
+                elmValue = elmItem.OwnerDocument.CreateElement("Attachment")
+                elmValue.SetAttribute("Source", strSource)
+                elmItem.AppendChild(elmValue)
+            Next
             Save_Store()
         End Sub
 
@@ -130,6 +137,9 @@ Namespace Outlook
                 If elmValue.HasAttribute("ValueType") Then
                     objUserProperty.Value = Convert.ChangeType(elmValue.GetAttribute("Value"), Type.GetType(elmValue.GetAttribute("ValueType")), CultureInfo.InvariantCulture)
                 End If
+            Next
+            For Each elmValue In elmStored.SelectNodes("Attachment")
+                colAttachments.lstSources.Add(elmValue.GetAttribute("Source"))
             Next
         End Sub
 

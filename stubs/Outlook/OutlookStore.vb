@@ -11,6 +11,7 @@
 '         <ContactItem EntryID="..." LastModificationTime="2026-03-02T10:00:00.0000000+01:00">
 '           <Property Name="FirstName" Value="Ann" />
 '           <UserProperty Name="Region" Type="1" Value="North" />
+'           <Attachment Source="/home/chris/Attachments/proposal.doc" />
 '         </ContactItem>
 '       </Folder>
 '     </Folder>
