@@ -6,6 +6,9 @@ Imports System.ComponentModel
 Imports Act.Framework.Activities
 Imports Act.Framework.Contacts
 Imports Act.Framework.Groups
+Imports Act.Framework.Histories
+Imports Act.Framework.Notes
+Imports Act.Framework.Opportunities
 Imports Act.Shared.Collections
 ''' <summary>
 ''' The conversion of the listed users' ACT! data into their Outlook folders.
@@ -83,6 +86,7 @@ Process_Error:
     Private Sub Process_Contacts_Of_User(ByVal iUserIndex As Integer)
         Dim Selected_Contacts As List(Of Contact)
         Dim ACT_Contact As Contact
+        Dim bolHistoryIndexOpen As Boolean
         Dim strDebug As String
 
         On Error GoTo Contacts_Error
@@ -93,7 +97,7 @@ Process_Error:
             Exit Sub
         End If
         Open_Contact_Index(iUserIndex)
-        Open_History_Index(Current_User_Database_Settings.User_History_Database)
+        bolHistoryIndexOpen = Open_History_Index(Current_User_Database_Settings.User_History_Database)
 
         strDebug = "PC1002"
         With Current_User_Database_Settings
@@ -103,7 +107,7 @@ Process_Error:
 
         For Each ACT_Contact In Selected_Contacts
             strDebug = "PC1003"
-            Convert_ACT_Contact(ACT_Contact)
+            Convert_ACT_Contact(ACT_Contact, bolHistoryIndexOpen)
             If bolCancelConversion Then GoTo Contacts_Exit
         Next
 
@@ -182,8 +186,12 @@ Contacts_Error:
     ''' Adds or updates the Outlook item of one ACT! contact in the mounted contact folder and
     ''' records it in the user's contact index. An item is updated only when the contact changed
     ''' since the last conversion, or always with Force Overwrite (bolIgnoreUpdateDates).
+    ''' With the History/Notes options the history entries and notes added in ACT! since the last
+    ''' conversion go into the item's Body, also when the contact itself is unchanged, and are
+    ''' recorded in the user's history index (open when bolHistoryIndexOpen); the opportunities are
+    ''' written with the contact's fields.
     ''' </summary>
-    Private Sub Convert_ACT_Contact(ByVal ACT_Contact As Contact)
+    Private Sub Convert_ACT_Contact(ByVal ACT_Contact As Contact, ByVal bolHistoryIndexOpen As Boolean)
         Dim OR_Record As Outlook_ID_Record
         Dim strContactID As String
         Dim strFullName As String
@@ -191,7 +199,17 @@ Contacts_Error:
         Dim ACT_Group As Group
         Dim frmNoName As frmContactNoName
         Dim bolNewItem As Boolean
+        Dim bolContactChanged As Boolean
         Dim iField As Integer
+        Dim DateLastHistory As Date
+        Dim DateLastNotes As Date
+        Dim DateNewestHistory As Date
+        Dim DateNewestNote As Date
+        Dim iHistoryCount As Integer
+        Dim History_Lines As New List(Of String)
+        Dim Note_Lines As New List(Of String)
+        Dim Attachment_Paths As New List(Of String)
+        Dim strAttachmentPath As String
         Dim strDebug As String
 
         On Error GoTo Convert_Error
@@ -207,8 +225,27 @@ Contacts_Error:
         outContact = Nothing
         If OR_Record.EntryID.Length > 0 Then outContact = Find_Outlook_Item(OR_Record.EntryID, OR_Record.StoreID)
         bolNewItem = outContact Is Nothing
-        ' An item unchanged since the last conversion is left as it is.
-        If Not (bolNewItem Or OR_Record.New_Record Or Current_Database_Settings.bolIgnoreUpdateDates Or ACT_Contact.EditDate > OR_Record.ACT_Update_Date) Then Exit Sub
+
+        strDebug = "CC1008"
+        If bolHistoryIndexOpen And (Current_Database_Settings.bolConvertHistory Or Current_Database_Settings.bolConvertNotes) Then
+            If Get_History_Tracking_Data(strContactID, DateLastHistory, iHistoryCount, DateLastNotes) Then
+                ' A new item, also one made again for an item deleted in Outlook, takes them all.
+                If bolNewItem Then
+                    DateLastHistory = Date.MinValue
+                    iHistoryCount = 0
+                    DateLastNotes = Date.MinValue
+                End If
+                If Current_Database_Settings.bolConvertHistory Then DateNewestHistory = Get_New_History_Lines(ACT_Contact, DateLastHistory, History_Lines, Attachment_Paths)
+                If Current_Database_Settings.bolConvertNotes Then DateNewestNote = Get_New_Note_Lines(ACT_Contact, DateLastNotes, Note_Lines)
+            End If
+        End If
+
+        ' An item unchanged since the last conversion only takes the history and notes added since.
+        bolContactChanged = bolNewItem Or OR_Record.New_Record Or Current_Database_Settings.bolIgnoreUpdateDates Or ACT_Contact.EditDate > OR_Record.ACT_Update_Date
+        If Not bolContactChanged Then
+            If History_Lines.Count = 0 And Note_Lines.Count = 0 Then Exit Sub
+            GoTo Add_History_And_Notes
+        End If
 
         strDebug = "CC1003"
         If strFullName.Length = 0 And Current_Database_Settings.bolUseCompanyName Then
@@ -264,9 +301,25 @@ Contacts_Error:
             outContact.FileAs = Build_File_As(Current_Database_Settings.iSaveAsSetting, outContact)
         End If
 
+        ' The opportunities are written anew under their heading with the contact's fields. Without
+        ' a heading they cannot be found again, so only a new item takes them.
+        If Current_Database_Settings.bolConvertSalesOpportunities And (bolNewItem Or Len(Current_Database_Settings.strSalesHeading) > 0) Then
+            outContact.Body = Add_Body_Section(outContact.Body, Current_Database_Settings.strSalesHeading, Get_Opportunity_Lines(ACT_Contact), True)
+        End If
+
+Add_History_And_Notes:
+        strDebug = "CC1009"
+        If Note_Lines.Count > 0 Then outContact.Body = Add_Body_Section(outContact.Body, Current_Database_Settings.strNotesHeading, Note_Lines, False)
+        If History_Lines.Count > 0 Then outContact.Body = Add_Body_Section(outContact.Body, Current_Database_Settings.strHistoryHeading, History_Lines, False)
+        For Each strAttachmentPath In Attachment_Paths
+            outContact.Attachments.Add(strAttachmentPath)
+        Next
+
         strDebug = "CC1007"
         outContact.Save()
         Update_Contacts_Sync_Data(OR_Record.Record_ID, ACT_Contact.EditDate, outContact.EntryID, oContacts.StoreID, outContact.LastModificationTime, strContactID)
+        If History_Lines.Count > 0 Then Update_History_Tracking_DB(strContactID, DateNewestHistory, iHistoryCount + History_Lines.Count)
+        If Note_Lines.Count > 0 Then Update_Notes_Tracking_DB(strContactID, DateNewestNote)
 
         If bolNewItem Then
             Current_User_Database_Settings.Statistics.iContactsAdded = Current_User_Database_Settings.Statistics.iContactsAdded + 1
@@ -310,6 +363,169 @@ Convert_Error:
         End With
 
         ACT_Field_Value = strValue
+    End Function
+
+    ''' <summary>
+    ''' The lines of the contact's history entries newer than DateLastHistory, newest first, into
+    ''' History_Lines: the entries of a type enabled in History_Enabled_Array, without those that
+    ''' have a file attached when Ignore Records With Attachments is on, and at most Max History
+    ''' (iMaxActivities) of them; 0 sets no limit. With Convert Attachments their attached files go
+    ''' into Attachment_Paths, but not those of an ignored extension. Returns the newest date taken.
+    ''' </summary>
+    Private Function Get_New_History_Lines(ByVal ACT_Contact As Contact, ByVal DateLastHistory As Date, ByVal History_Lines As List(Of String), ByVal Attachment_Paths As List(Of String)) As Date
+        Dim New_Histories As New List(Of History)
+        Dim ACT_History As History
+        Dim strLine As String
+
+        For Each ACT_History In ACT_Contact.Histories
+            If ACT_History.HistoryType >= 0 AndAlso ACT_History.HistoryType < History_Enabled_Array.Count AndAlso History_Enabled_Array(ACT_History.HistoryType) Then
+                If ACT_History.Date > DateLastHistory And Not (Current_Database_Settings.bolIgnoreRecordsWithAttachments And ACT_History.AttachmentPath.Length > 0) Then
+                    New_Histories.Add(ACT_History)
+                End If
+            End If
+        Next
+        New_Histories.Sort(Function(x, y) y.Date.CompareTo(x.Date))
+        If Current_Database_Settings.iMaxActivities > 0 And New_Histories.Count > Current_Database_Settings.iMaxActivities Then
+            New_Histories.RemoveRange(Current_Database_Settings.iMaxActivities, New_Histories.Count - Current_Database_Settings.iMaxActivities)
+        End If
+
+        For Each ACT_History In New_Histories
+            strLine = Format(ACT_History.Date, "yyyy-MM-dd HH:mm") & " " & History_Type_Name(ACT_History.HistoryType) & ": " & ACT_History.Regarding
+            If ACT_History.Details.Length > 0 Then strLine = strLine & " - " & ACT_History.Details
+            History_Lines.Add(strLine & Owner_Name_Text(ACT_History.OwnerID))
+            If Current_Database_Settings.bolConvertAttachments And ACT_History.AttachmentPath.Length > 0 Then
+                If Not (Current_Database_Settings.bolIgnoreAttachmentsWithExtension And Is_Extension_Ignored(ACT_History.AttachmentPath)) Then Attachment_Paths.Add(ACT_History.AttachmentPath)
+            End If
+        Next
+
+        Get_New_History_Lines = Date.MinValue
+        If New_Histories.Count > 0 Then Get_New_History_Lines = New_Histories(0).Date
+    End Function
+
+    ''' <summary>
+    ''' The lines of the contact's notes newer than DateLastNotes, newest first, into Note_Lines.
+    ''' Returns the newest date taken.
+    ''' </summary>
+    Private Function Get_New_Note_Lines(ByVal ACT_Contact As Contact, ByVal DateLastNotes As Date, ByVal Note_Lines As List(Of String)) As Date
+        Dim New_Notes As New List(Of Note)
+        Dim ACT_Note As Note
+
+        For Each ACT_Note In ACT_Contact.Notes
+            If ACT_Note.Date > DateLastNotes Then New_Notes.Add(ACT_Note)
+        Next
+        New_Notes.Sort(Function(x, y) y.Date.CompareTo(x.Date))
+
+        For Each ACT_Note In New_Notes
+            Note_Lines.Add(Format(ACT_Note.Date, "yyyy-MM-dd HH:mm") & " " & ACT_Note.Text & Owner_Name_Text(ACT_Note.OwnerID))
+        Next
+
+        Get_New_Note_Lines = Date.MinValue
+        If New_Notes.Count > 0 Then Get_New_Note_Lines = New_Notes(0).Date
+    End Function
+
+    ''' <summary>
+    ''' One line for each of the contact's opportunities: name, stage, amount and expected close date.
+    ''' </summary>
+    Private Function Get_Opportunity_Lines(ByVal ACT_Contact As Contact) As List(Of String)
+        Dim ACT_Opportunity As Opportunity
+
+        Get_Opportunity_Lines = New List(Of String)
+        For Each ACT_Opportunity In ACT_Contact.Opportunities
+            Get_Opportunity_Lines.Add(ACT_Opportunity.Name & ": " & ACT_Opportunity.Stage & ", " & Format(ACT_Opportunity.Amount, "#,##0.00") & ", expected close " & Format(ACT_Opportunity.ExpectedCloseDate, "yyyy-MM-dd"))
+        Next
+    End Function
+
+    ''' <summary>
+    ''' " [name]" of the ACT! user whose own contact has the ID OwnerID, from User_Quick_Look_Array,
+    ''' with Add Owner Name; "" without it or for a user not in the list.
+    ''' </summary>
+    Private Function Owner_Name_Text(ByVal OwnerID As Guid) As String
+        Dim iUser As Integer
+
+        Owner_Name_Text = ""
+        If Not Current_Database_Settings.bolAddNotesOwner Then Exit Function
+        For iUser = 0 To Total_Quick_User_Name_And_ID_Array - 1
+            If String.Compare(User_Quick_Look_Array(iUser).strUserUniqueID, OwnerID.ToString, True) = 0 Then
+                Owner_Name_Text = " [" & User_Quick_Look_Array(iUser).strUserName & "]"
+                Exit Function
+            End If
+        Next
+    End Function
+
+    ''' <summary>
+    ''' The name of a type of the HISTORY TYPES list (GlobalVariables); "History" for another number.
+    ''' </summary>
+    Private Function History_Type_Name(ByVal iHistoryType As Integer) As String
+        Select Case iHistoryType
+            Case history_callattempt : History_Type_Name = "Call Attempted"
+            Case history_callcomplete : History_Type_Name = "Call Completed"
+            Case history_callreceived : History_Type_Name = "Call Received"
+            Case history_lettersent : History_Type_Name = "Letter Sent"
+            Case history_meetingdone : History_Type_Name = "Meeting Held"
+            Case history_meetingnotdone : History_Type_Name = "Meeting Not Held"
+            Case history_tododone : History_Type_Name = "To-do Done"
+            Case history_todonotdone : History_Type_Name = "To-do Not Done"
+            Case history_timer : History_Type_Name = "Timer"
+            Case history_callerased : History_Type_Name = "Call Erased"
+            Case history_deletedcontact : History_Type_Name = "Contact Deleted"
+            Case history_updatecontact : History_Type_Name = "Field Changed"
+            Case history_updateconact : History_Type_Name = "Contact Updated"
+            Case history_updatedelact : History_Type_Name = "Activity Deleted"
+            Case history_msgemailsent : History_Type_Name = "E-mail Sent"
+            Case history_callleftmessage : History_Type_Name = "Call Left Message"
+            Case history_faxsent : History_Type_Name = "Fax Sent"
+            Case history_syncsent : History_Type_Name = "Sync Sent"
+            Case history_syncreceived : History_Type_Name = "Sync Received"
+            Case history_replacefieldslog : History_Type_Name = "Fields Replaced"
+            Case history_todoerased : History_Type_Name = "To-do Erased"
+            Case history_meetingerased : History_Type_Name = "Meeting Erased"
+            Case history_error : History_Type_Name = "Error"
+            Case Else : History_Type_Name = "History"
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' True when the file's extension is in Attachments_Not_To_Include.
+    ''' </summary>
+    Private Function Is_Extension_Ignored(ByVal strFilePath As String) As Boolean
+        Dim strExtension As String
+        Dim iExtension As Integer
+
+        strExtension = LCase(IO.Path.GetExtension(strFilePath)).TrimStart("."c)
+        Is_Extension_Ignored = False
+        For iExtension = 0 To Total_Attachments_Not_To_Include - 1
+            If Attachments_Not_To_Include(iExtension) = strExtension Then Is_Extension_Ignored = True
+        Next
+    End Function
+
+    ''' <summary>
+    ''' The Body text strBody with the lines put under a heading: right below the heading line when
+    ''' the Body has one, so that lines added later come first, else as a new section at the end,
+    ''' after a blank line. With bolReplace the lines under the heading, down to the next blank line,
+    ''' are taken out first. A blank heading gives a section without a heading line, at the end.
+    ''' </summary>
+    Private Function Add_Body_Section(ByVal strBody As String, ByVal strHeading As String, ByVal Section_Lines As List(Of String), ByVal bolReplace As Boolean) As String
+        Dim Body_Lines As New List(Of String)
+        Dim iHeading As Integer
+
+        If Len(strBody) > 0 Then Body_Lines.AddRange(Split(strBody, vbCrLf))
+        iHeading = -1
+        If Len(strHeading) > 0 Then iHeading = Body_Lines.IndexOf(strHeading)
+
+        If iHeading >= 0 Then
+            If bolReplace Then
+                Do While iHeading + 1 < Body_Lines.Count AndAlso Body_Lines(iHeading + 1).Length > 0
+                    Body_Lines.RemoveAt(iHeading + 1)
+                Loop
+            End If
+            Body_Lines.InsertRange(iHeading + 1, Section_Lines)
+        ElseIf Section_Lines.Count > 0 Then
+            If Body_Lines.Count > 0 Then Body_Lines.Add("")
+            If Len(strHeading) > 0 Then Body_Lines.Add(strHeading)
+            Body_Lines.AddRange(Section_Lines)
+        End If
+
+        Add_Body_Section = Join(Body_Lines.ToArray, vbCrLf)
     End Function
 
     ''' <summary>

@@ -1344,6 +1344,39 @@ Set_User_Error:
     End Sub
 #End Region
 
+#Region "Get_History_Tracking_Data"
+    ''' <summary>
+    ''' Reads the last history date, the history count and the last notes date stored for one
+    ''' contact in the open history index. A contact without a row, or a Null column, gives
+    ''' Date.MinValue and 0. Returns False, reported, when the history index cannot be read.
+    ''' </summary>
+    Function Get_History_Tracking_Data(ByVal strContactID As String, ByRef DateLastHistoryRecorded As Date, ByRef iTotalHistoryRecords As Integer, ByRef DateLastNotesRecorded As Date) As Boolean
+        On Error GoTo ErrorHandler
+
+        Get_History_Tracking_Data = False
+        DateLastHistoryRecorded = Date.MinValue
+        iTotalHistoryRecords = 0
+        DateLastNotesRecorded = Date.MinValue
+
+        With rstHistoryUpdate
+            .Seek(strContactID, SeekEnum.adSeekFirstEQ)
+            If Not .EOF Then
+                If Not IsDBNull(.Fields("Last_History_Updated").Value) Then DateLastHistoryRecorded = .Fields("Last_History_Updated").Value
+                If Not IsDBNull(.Fields("History_Count").Value) Then iTotalHistoryRecords = .Fields("History_Count").Value
+                If Not IsDBNull(.Fields("Last_Notes_Updated").Value) Then DateLastNotesRecorded = .Fields("Last_Notes_Updated").Value
+            End If
+        End With
+        Get_History_Tracking_Data = True
+
+ErrorHandler_Exit:
+        Exit Function
+
+ErrorHandler:
+        LORVITEC_Status_Handling_Module("Error: " & Err.Description & " on Get History Tracking Data.", True)
+        Resume ErrorHandler_Exit
+    End Function
+#End Region
+
 #Region "Update_History_Tracking_DB"
     ''' <summary>
     ''' Stores the last history date and count for one contact, adding the row when it is missing.
