@@ -198,6 +198,8 @@ Contacts_Error:
         Dim strCategories As String
         Dim ACT_Group As Group
         Dim frmNoName As frmContactNoName
+        Dim Field_Descriptor As ContactFieldDescriptor
+        Dim strFieldValue As String
         Dim bolNewItem As Boolean
         Dim bolContactChanged As Boolean
         Dim iField As Integer
@@ -257,7 +259,15 @@ Contacts_Error:
             bolIgnoreThisContact = True
             strContact_Name_Entered = ""
             frmNoName = New frmContactNoName
+            ' The dialog lists the contact's fields that have a value, so the user sees which contact it is.
+            frmNoName.ListContactDetails.Columns.Add("Field", 120)
+            frmNoName.ListContactDetails.Columns.Add("Value", 220)
+            For Each Field_Descriptor In ACTFM.Contacts.GetContactFieldDescriptors
+                strFieldValue = Check_For_Null_String(ACT_Contact.FieldValue(Field_Descriptor.Name))
+                If strFieldValue.Length > 0 Then frmNoName.ListContactDetails.Items.Add(Field_Descriptor.DisplayName).SubItems.Add(strFieldValue)
+            Next
             frmNoName.ShowDialog()
+            If frmNoName.chkMakeNameSameAsCompany.CheckState = CheckState.Checked Then strContact_Name_Entered = Check_For_Null_String(ACT_Contact.FieldValue("TBL_CONTACT.COMPANYNAME"))
             frmNoName.Dispose()
             If bolIgnoreThisContact Then Exit Sub
             strFullName = strContact_Name_Entered

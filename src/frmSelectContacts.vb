@@ -18,6 +18,7 @@ Partial Friend Class frmSelectContacts
   Dim bolStopListingContacts As Boolean
   Dim MyRecordContactID As String
   Dim bolIncludePrivateContacts As Boolean
+  Dim StrSubgroups As Boolean
   Dim bolIncludePrivateActivites As Boolean
   Dim bolMatchRecordManager As Boolean
   Dim bolRetrievingList As Boolean
@@ -72,7 +73,6 @@ Partial Friend Class frmSelectContacts
   Public Sub List_Selected_Contacts_For_User(ByVal strContactID As String)
     Dim bolALLRecords As Boolean
     Dim rsCheckit As ADODB.Recordset
-    Dim StrSubgroups As Boolean
     Dim lngGroupID As String
     Dim str2005ContactsPrivate As String
     Dim strDummy As String
@@ -191,8 +191,9 @@ ErrorHandler:
   ''' <summary>
   ''' Lists the contacts of the user logged on to ACT! (txtUserSelectedID) into ListContacts2
   ''' (Company, Name) and ListContacts (Name, Company): iListType 0 all, 2 the calendar contacts of
-  ''' Create_Calendar_Conversion_Array, 3 the members of group strGroupID; the private-contact and
-  ''' record-manager rules are the form's fields. A Close click stops the listing.
+  ''' Create_Calendar_Conversion_Array, 3 the members of group strGroupID (and of its subgroups with
+  ''' StrSubgroups); the private-contact and record-manager rules are the form's fields. A Close
+  ''' click stops the listing.
   ''' </summary>
   Public Sub List_Selected_2005Contacts(ByVal iListType As Integer, ByVal strQuery As String, ByVal strACTUsername As String, ByVal strACTPassword As String, ByVal strGroupID As String)
     Dim Selected_Contacts As List(Of Contact)
@@ -210,7 +211,7 @@ ErrorHandler:
       Case 2
         Selected_Contacts = Calendar_Conversion_Array
       Case 3
-        Selected_Contacts = Get_Selected_ACT_Contacts(2, MyRecordContactID, strGroupID, False, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
+        Selected_Contacts = Get_Selected_ACT_Contacts(2, MyRecordContactID, strGroupID, StrSubgroups, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
       Case Else
         Selected_Contacts = Get_Selected_ACT_Contacts(0, MyRecordContactID, "", False, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
     End Select

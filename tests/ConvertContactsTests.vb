@@ -131,6 +131,21 @@ Public Class ConvertContactsTests
         Assert.AreEqual("Riverside Office Furniture", Outlook_Contact("Riverside Orders").CompanyName)
     End Sub
 
+    <Test> Public Sub The_No_Name_Dialog_Shows_The_Contact_And_Can_Name_It_After_Its_Company()
+        Start_With_Contact_Folder("Chris Admin", "admin")
+        Dim details As String() = Nothing
+
+        Process_Users(New Action(Of Form)(Sub(f)
+                                               Dim frm = DirectCast(f, frmContactNoName)
+                                               details = frm.ListContactDetails.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ": " & i.SubItems(1).Text).ToArray()
+                                               frm.chkMakeNameSameAsCompany.Checked = True
+                                               frm.ApplyFlags.PerformClick()
+                                           End Sub))
+
+        Assert.That(details, Has.Member("Company: Riverside Office Furniture"))
+        Assert.AreEqual("Riverside Office Furniture", Outlook_Contact("Riverside Office Furniture").CompanyName)
+    End Sub
+
     <Test> Public Sub A_User_Defined_Field_Becomes_A_User_Property_Of_Its_Type()
         Start_With_Contact_Folder("Chris Admin", "admin")
         Answers.Enqueue("Yes")

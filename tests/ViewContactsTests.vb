@@ -42,16 +42,23 @@ Public Class ViewContactsTests
         Assert.AreEqual("Total Contacts: 0", View_Contacts().StatusBar1.Panels(0).Text)
     End Sub
 
-    <Test> Public Sub View_Lists_The_Members_Of_The_Users_Group()
+    <Test> Public Sub View_Lists_The_Members_Of_The_Users_Group_And_With_Subgroups_On_Theirs()
         Start_As_User("Chris Admin", "admin")
         Main.ComboConversionType.SelectedIndex = 2
         Main.txtGroupSelected.Text = "Customers"
         Main.txtGroupID.Text = "a0000000-0000-4000-8000-000000000001"
+        Main.chkConvertSubgroups.Checked = False
 
         Dim frm = View_Contacts()
 
         CollectionAssert.AreEqual({"Maria Lopez", "Emma Fischer"}, Names(frm))
         Assert.AreEqual("Total Contacts: 2", frm.StatusBar1.Panels(0).Text)
+
+        ' James O'Neill is in the subgroup Prospects only: the contacts Process converts.
+        Main.chkConvertSubgroups.Checked = True
+        frm = View_Contacts()
+        CollectionAssert.AreEqual({"Maria Lopez", "James O'Neill", "Emma Fischer"}, Names(frm))
+        Assert.AreEqual("Total Contacts: 3", frm.StatusBar1.Panels(0).Text)
     End Sub
 
     <Test> Public Sub View_Leaves_Out_Private_Contacts_And_Keeps_Only_Managed_Ones_As_Set()
