@@ -67,7 +67,7 @@ Error_Routine:
             LORVITEC_Status_Handling_Module("Opening SyncContacts", False)
         End If
         rstContactSyncDB = New Recordset
-        Call Open_Records(User_Database_Settings(iUserIndex).User_Contacts_Database, CursorLocationEnum.adUseServer, "Open SyncDatabase:" & User_Database_Settings(iUserIndex).User_Contacts_Database, rstContactSyncDB)
+        If Open_Records(User_Database_Settings(iUserIndex).User_Contacts_Database, CursorLocationEnum.adUseServer, "Open SyncDatabase:" & User_Database_Settings(iUserIndex).User_Contacts_Database, rstContactSyncDB) <> 1 Then Exit Function
         Open_Contact_Index = True
 
         ' Seek on this recordset works only once Index is set, and that can only be done after
@@ -102,7 +102,7 @@ Open_Contact_Index_Error:
         Debug_String = "DB Open: 12001"
         If bolBackgroundVerbose Then LORVITEC_Status_Handling_Module("Opening SyncContacts", False)
         rstHistoryUpdate = New Recordset
-        Call Open_Records(strHistoryIndexName, CursorLocationEnum.adUseServer, "Open SyncDatabase:" & strHistoryIndexName, rstHistoryUpdate)
+        If Open_Records(strHistoryIndexName, CursorLocationEnum.adUseServer, "Open SyncDatabase:" & strHistoryIndexName, rstHistoryUpdate) <> 1 Then Exit Function
         Open_History_Index = True
 
         ' The history and notes tracking updates Seek on ACT_Unique_ID.
@@ -237,7 +237,7 @@ Get_Outlook_Record_Error:
         Debug_String = "DB Open: 1345001"
         LORVITEC_Status_Handling_Module("Opening Activity Sync Database", False)
         rstActivitiesSyncDB = New Recordset
-        Open_Activity_Synchronization_Database = Open_Records(strActivityDatabase, CursorLocationEnum.adUseServer, "Open Sync Activities:" & strActivityDatabase, rstActivitiesSyncDB)
+        Open_Activity_Synchronization_Database = (Open_Records(strActivityDatabase, CursorLocationEnum.adUseServer, "Open Sync Activities:" & strActivityDatabase, rstActivitiesSyncDB) = 1)
         rstActivitiesSyncDB.Index = "ACT_Item_ID"
 
 Set_Index_Exit:
@@ -246,6 +246,7 @@ Set_Index_Exit:
 eSetIndex:
 
         LORVITEC_Status_Handling_Module("Error: " & Debug_String & ", " & Err.Description & " on Open Activity Index.", True)
+        Open_Activity_Synchronization_Database = False
         Resume Set_Index_Exit
     End Function
 
@@ -277,7 +278,7 @@ eSetIndex:
         Debug_String = "DB Open: 1345001"
         LORVITEC_Status_Handling_Module("Opening Tasks Sync Database", False)
         rstTasksSyncDB = New Recordset
-        Open_Tasks_Synchronization_Database = Open_Records(strActivityDatabase, CursorLocationEnum.adUseServer, "Open Sync Tasks:" & strActivityDatabase, rstTasksSyncDB)
+        Open_Tasks_Synchronization_Database = (Open_Records(strActivityDatabase, CursorLocationEnum.adUseServer, "Open Sync Tasks:" & strActivityDatabase, rstTasksSyncDB) = 1)
         rstTasksSyncDB.Index = "ACT_Item_ID"
 
 Set_Index_Exit:
@@ -286,6 +287,7 @@ Set_Index_Exit:
 eSetIndex:
 
         LORVITEC_Status_Handling_Module("Error: " & Debug_String & ", " & Err.Description & " on Open Tasks Index.", True)
+        Open_Tasks_Synchronization_Database = False
         Resume Set_Index_Exit
     End Function
 
@@ -1465,6 +1467,7 @@ ErrorHandler:
 #Region "Populate_User_Settings_Array_With_Folder_Info_Only"
     Public Sub Populate_User_Settings_Array_With_Folder_Info_Only()
         Dim rstLocal As Recordset
+        On Error GoTo eFillSettings
 
         Total_User_Database_Settings = 0
         ' Leaves one empty slot even when Users has no rows while the count stays 0. Callers must

@@ -59,9 +59,10 @@ Module Outlook_Modules
                     If Err.Number <> 0 Then
                         MsgBox("Error on logon to profile: " & strProfileName & " " & vbCrLf & Err.Description)
                         Err.Clear()
-                        ' On a failed logon, the instance this call started is shut down before
-                        ' returning False.
+                        ' On a failed logon, the instance this call started is shut down and
+                        ' released before returning False, so the next call starts a new one.
                         gOutlookApplication.Quit()
+                        gOutlookApplication = Nothing
                         Start_Outlook = False
                         Exit Function
                     End If

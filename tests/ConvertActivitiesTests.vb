@@ -176,4 +176,15 @@ Public Class ConvertActivitiesTests
         Assert.AreEqual(0, Outlook_Items("Calendar").Count)
         Assert.AreEqual(2, Outlook_Items("Tasks").Count)
     End Sub
+
+    <Test> Public Sub Sync_Tables_Missing_From_The_Settings_Database_Skip_The_Calendar_And_To_Dos_With_A_Message()
+        Start_With_Activity_Folders("Chris Admin", "admin")
+        Settings_Value("Users", "UserName", "Chris Admin", "User_Activities_Database", "User26_Activities")
+        Settings_Value("Users", "UserName", "Chris Admin", "User_Tasks_Database", "User26_Tasks")
+
+        Process_Users()
+
+        Assert.That(Status_Lines(), Has.Member("The calendar folder of Chris Admin is not set or could not be opened: calls and meetings are skipped."))
+        Assert.That(Status_Lines(), Has.Member("The task folder of Chris Admin is not set or could not be opened: to-dos are skipped."))
+    End Sub
 End Class

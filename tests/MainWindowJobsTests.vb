@@ -220,6 +220,19 @@ Public Class MainWindowJobsTests
         Assert.That(Dialogs, Has.Count.EqualTo(2).And.All.EndsWith("You have to select a folder using the pick folder tool."))
     End Sub
 
+    <Test> Public Sub Folder_Picker_Fails_Again_With_An_Outlook_Profile_That_Is_Not_Set_Up()
+        Settings_Value("Database_Setting", Nothing, Nothing, "Outlook_Profile_Username", "Nobody")
+        Dim frm = Start_Program()
+        GlobalVariables.bolValidLicense = True
+        GlobalVariables.gOutlookApplication = Nothing ' no Outlook started yet, as in a program just started
+        Select_User("Pat Sales")
+        Pick_Folder(frm.PictureBox1, "Personal Folders\Contacts")
+        Pick_Folder(frm.PictureBox1, "Personal Folders\Contacts")
+
+        Assert.That(Dialogs, Has.Exactly(2).Contains("Error on logon to profile: Nobody"))
+        Assert.AreEqual("", Settings_Value("Users", "UserName", "Pat Sales", "Contact_Folder_Name"))
+    End Sub
+
     Private Shared Function Tab_Centre(tabs As TabControl, iTab As Integer) As Point
         Show_Tab_Of(tabs)
         Dim rect = tabs.GetTabRect(iTab)

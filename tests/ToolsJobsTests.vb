@@ -180,6 +180,24 @@ Public Class ToolsJobsTests
         Assert.AreEqual({0, 0, 0, 0, 1}, {"SyncContacts_User2", "History_List2", "User2_Activities", "User2_Tasks", "SyncContacts_User3"}.Select(Function(s) Column(s, If(s.StartsWith("History"), "ACT_Unique_ID", "ACT_Item_ID")).Count))
     End Sub
 
+    <Test> Public Sub Outlook_Clean_Reports_A_User_Row_Without_A_Name_And_Lists_The_Users_Before_It()
+        Dim frm = Start_Program()
+        Select_User("Pat Sales")
+        Select_User("Lee Support")
+        Settings_Value("Users", "UserName", "Lee Support", "UserName", DBNull.Value)
+        GlobalVariables.bolValidLicense = True
+        Dim lstListed As New List(Of String)
+        Answers.Enqueue("OK")
+        Answers.Enqueue(Use(Of frmOutlookClean)(Sub(c)
+                                                    lstListed.AddRange(c.ListUsers.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                                                    c.Close()
+                                                End Sub))
+        frm.MenuItem4.PerformClick()
+
+        Assert.That(Dialogs, Has.Some.Contains("on Populate_User_Settings_Array_With_Folder_Info_Only"))
+        CollectionAssert.IsSupersetOf(lstListed, {"Chris Admin", "Pat Sales"})
+    End Sub
+
     <Test> Public Sub Refresh_Users_Lists_A_User_Added_To_The_ACT_Database()
         Dim frm = Start_Program()
         GlobalVariables.bolValidLicense = True
