@@ -328,7 +328,7 @@ eSetIndex:
 
 #Region "Open and Close Routines"
     Function Act_On_Records(ByVal strQuery As Object, ByVal strCalling_Module As Object) As Short
-        'STATUS: This routine opens a recordset with a given query, returning the success of the action and the recordset itself.
+        'STATUS: This routine opens a recordset with a given query, returning 1 on success and -1 after reporting the error, as Open_Records does.
         Dim rstRecords As New Recordset
         On Error GoTo ErrorHandler
         Dim SQL As String
@@ -351,12 +351,14 @@ eSetIndex:
             .Open(strQuery)
 
         End With
+        Act_On_Records = 1
 
         Exit Function
 ErrorHandler:
 
         LORVITEC_Status_Handling_Module("Error: " & Err.Number & ", " & Err.Description & " Query: " & strQuery & " Module: " & strCalling_Module, True)
         Err.Clear()
+        Act_On_Records = -1
         Exit Function
 
     End Function
@@ -408,6 +410,7 @@ Delete_Error:
         dbrst.Seek(strDeleteKeyValue, SeekEnum.adSeekFirstEQ)
 
         If dbrst.EOF Then
+            dbrst.Index = "ACT_Item_ID"
             Exit Sub
         End If
 
@@ -521,6 +524,7 @@ Mount_Outlook_Contacts_Error:
     End Function
 
     Public Function Mount_Outlook_Calendar_Folder(ByVal iUserIndex As Integer) As Boolean
+        On Error GoTo Mount_Outlook_Calendar_Error
 
         Dim Debug_String As String
 
@@ -558,12 +562,14 @@ Mount_Outlook_Contacts_Error:
         Mount_Outlook_Calendar_Folder = True
 Mount_Outlook_Calendar_Exit:
         Exit Function
+Mount_Outlook_Calendar_Error:
         Mount_Outlook_Calendar_Folder = False
         Resume Mount_Outlook_Calendar_Exit
 
     End Function
 
     Public Function Mount_Outlook_Task_Folder(ByVal iUserIndex As Integer) As Boolean
+        On Error GoTo Mount_Outlook_Task_Error
         Dim Debug_String As String
 
         Debug_String = "CS1005 - Incorrect Task Folder (reset the folder using the pick folder button)"
@@ -600,6 +606,7 @@ Mount_Outlook_Calendar_Exit:
         Mount_Outlook_Task_Folder = True
 Mount_Outlook_Task_Exit:
         Exit Function
+Mount_Outlook_Task_Error:
         Mount_Outlook_Task_Folder = False
         Resume Mount_Outlook_Task_Exit
 
@@ -784,7 +791,7 @@ Do_Contact_Error:
             Err.Clear()
             Call Close_Contact_Index()
             Call Open_Contact_Index(iUserIndex)
-            GoTo startagain
+            Resume startagain
         End If
         Does_Outlook_Contact_Exist = False
         Resume Do_Contact_Error_Exit
