@@ -328,7 +328,7 @@ eSetIndex:
 
 #Region "Open and Close Routines"
     Function Act_On_Records(ByVal strQuery As Object, ByVal strCalling_Module As Object) As Short
-        'STATUS: This routine opens a recordset with a given query, returning 1 on success and -1 after reporting the error, as Open_Records does.
+        'STATUS: This routine opens a recordset with a given query and closes it, returning 1 on success and -1 after reporting the error, as Open_Records does.
         Dim rstRecords As New Recordset
         On Error GoTo ErrorHandler
         Dim SQL As String
@@ -351,6 +351,7 @@ eSetIndex:
             .Open(strQuery)
 
         End With
+        Call Close_Records(rstRecords)
         Act_On_Records = 1
 
         Exit Function
@@ -919,6 +920,7 @@ Get_Database_Settings_Exit:
         Exit Function
 Return_Database_Settings:
         MsgBox("Error on Retrieve Overall Database Settings To Memory. Error: " & Err.Description)
+        Call Close_Records(rstRecords)
         Resume Get_Database_Settings_Exit
     End Function
 #End Region
@@ -1389,7 +1391,7 @@ ErrorHandler:
 #Region "Update_History_Tracking_DB"
     ''' <summary>
     ''' Stores the last history date and count for one contact, adding the row when it is missing.
-    ''' Errors are cleared with no report, so a failed write leaves no trace.
+    ''' A failed write is reported.
     ''' </summary>
     Sub Update_History_Tracking_DB(ByVal strContactID As String, ByVal DateLastHistoryRecorded As Date, ByVal iTotalHistoryRecords As Integer)
         On Error GoTo ErrorHandler
@@ -1428,6 +1430,7 @@ ErrorHandler_Exit:
         Exit Sub
 
 ErrorHandler:
+        LORVITEC_Status_Handling_Module("Error: " & Err.Description & " on Update History Tracking DB.", True)
         Err.Clear()
         Resume ErrorHandler_Exit
     End Sub
@@ -1436,7 +1439,7 @@ ErrorHandler:
 #Region "Update_Notes_Tracking_DB"
     ''' <summary>
     ''' Writes only Last_Notes_Updated. A newly added row gets no history date or count here, and
-    ''' errors are cleared with no report.
+    ''' a failed write is reported.
     ''' </summary>
     Sub Update_Notes_Tracking_DB(ByVal strContactID As String, ByVal DateLastHistoryRecorded As Date)
         On Error GoTo ErrorHandler
@@ -1464,6 +1467,7 @@ ErrorHandler_Exit:
         Exit Sub
 
 ErrorHandler:
+        LORVITEC_Status_Handling_Module("Error: " & Err.Description & " on Update Notes Tracking DB.", True)
         Err.Clear()
         Resume ErrorHandler_Exit
 

@@ -867,6 +867,7 @@ L1:
             rsAct_To_Outlook_Field_Match_Records.MoveNext()
         Loop
 L0:
+        Call Close_Records(rsAct_To_Outlook_Field_Match_Records)
         Exit Sub
 L1:
 

@@ -212,7 +212,6 @@ Module actLOGIN
         Add_Outlook_Field("BusinessFaxNumber", 1, False)
         Add_Outlook_Field("BusinessHomePage", 1, False)
         Add_Outlook_Field("BusinessTelephoneNumber", 1, False)
-        Add_Outlook_Field("Business2TelephoneNumber", 1, False)
         Add_Outlook_Field("CallbackTelephoneNumber", 1, False)
         Add_Outlook_Field("CarTelephoneNumber", 1, False)
         Add_Outlook_Field("Children", 1, False)
