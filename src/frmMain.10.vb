@@ -121,7 +121,7 @@ TryAGAIN:
                 txtAppointment_EntryID.Text = ""
                 .Fields("Calendar_Folder_EntryID").Value = ""
                 txtAppointment_StoreID.Text = ""
-                .Fields("Calendar_Folder_Name").Value = ""
+                .Fields("Calendar_Folder_StoreID").Value = ""
 
                 chkConvertCalls.Checked = True
                 .Fields("Convert_Calls").Value = True
@@ -133,7 +133,7 @@ TryAGAIN:
                 txtTask_Folder_EntryID.Text = ""
                 .Fields("Todo_Folder_EntryID").Value = ""
                 txtTask_Folder_StoreID.Text = ""
-                .Fields("Todo_Folder_Name").Value = ""
+                .Fields("Todo_Folder_StoreID").Value = ""
 
                 chkConvertAlarms.Checked = False
                 .Fields("Convert_Alarms").Value = False
@@ -212,14 +212,19 @@ TryAGAIN:
         bolAccessingDatabaseSettings = False
         Exit Sub
 errHandler:
-        Err.Clear()
         ' iReTry is incremented at TryAGAIN, so the fifth failure is the one that shows the
         ' message.
         If iReTry < 5 Then
-            GoTo TryAGAIN
+            Err.Clear()
+            Resume TryAGAIN
         Else
             MsgBox("Error on Display User Information. Error: " & Err.Description)
         End If
+        ' After the last failure the recordset is closed and the flags are lowered, so later
+        ' edits are handled again.
+        Close_Records(rsRecordset)
+        bolFirstTimeUp = False
+        bolAccessingDatabaseSettings = False
     End Sub
     Private Sub txtOutlookProfilePassword_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         If bolFirstTimeUp = False Then

@@ -324,7 +324,7 @@ Err_Handler:
 
         On Error GoTo Err_Handler
 
-        ' The license and database checks run before Outlook is started or anything is written.
+        ' The license, database and user checks run before Outlook is started or anything is written.
         If bolValidLicense = False Then
             MsgBox("License has expired. Returning to main menu...")
             Exit Sub
@@ -335,7 +335,10 @@ Err_Handler:
             Exit Sub
         End If
 
-        If Len(txtCurrentUserID.Text) = 0 Then MsgBox("You must first select a user.")
+        If Len(txtCurrentUserID.Text) = 0 Then
+            MsgBox("You must first select a user.")
+            Exit Sub
+        End If
 
         StatusBar1.Panels(0).Text = "Starting Outlook"
 
@@ -526,7 +529,10 @@ Err_Handler:
             Exit Sub
         End If
 
-        If Len(txtCurrentUserID.Text) = 0 Then MsgBox("You must first select a user.")
+        If Len(txtCurrentUserID.Text) = 0 Then
+            MsgBox("You must first select a user.")
+            Exit Sub
+        End If
 
         StatusBar1.Panels(0).Text = "Starting Outlook"
 

@@ -220,6 +220,29 @@ Public Class MainWindowJobsTests
         Assert.That(Dialogs, Has.Count.EqualTo(2).And.All.EndsWith("You have to select a folder using the pick folder tool."))
     End Sub
 
+    <Test> Public Sub Calendar_And_Task_Pickers_Stop_When_No_User_Is_Selected()
+        ' The saved ACT! login fails, so no user is listed or selected.
+        Settings_Value("Database_Setting", Nothing, Nothing, "Password", Common_GLobals.Our_License_Manager.VBarEncrypt("wrong"))
+        Dim frm = Start_Program()
+        GlobalVariables.bolValidLicense = True
+        Dialogs.Clear()
+        Pick_Folder(frm.PictureBox2, "Personal Folders\Calendar")
+        Pick_Folder(frm.PictureBox4, "Personal Folders\Tasks")
+        Assert.That(Dialogs, Has.Count.EqualTo(2).And.All.EndsWith("You must first select a user."))
+        Assert.AreEqual({"", ""}, {frm.txtAppointments_Folder.Text, frm.txtTask_Folder.Text})
+    End Sub
+
+    <Test> Public Sub A_User_Whose_Settings_Fail_To_Load_Is_Told_Why_And_The_List_Goes_On_Working()
+        Dim frm = Start_Program()
+        Select_User("Pat Sales")
+        Settings_Value("Users", "UserName", "Pat Sales", "Convert_Alarms", DBNull.Value)
+        Dialogs.Clear()
+        Select_User("Pat Sales")
+        Assert.That(Dialogs, Has.Count.EqualTo(1).And.All.Contains("Error on Display User Information. Error: ").And.None.EndsWith("Error: "))
+        Check_User("Lee Support", True)
+        Assert.AreEqual("Lee Support", frm.Current_User.Text)
+    End Sub
+
     Private Shared Function Tab_Centre(tabs As TabControl, iTab As Integer) As Point
         Show_Tab_Of(tabs)
         Dim rect = tabs.GetTabRect(iTab)
