@@ -783,6 +783,8 @@ Failed_Retrieving_Contacts_Folder:
 
         MsgBox("Failed retrieving contact folder. Error: " & Err.Description)
 
+        Close_Records(rstUsers)
+
         Resume Exit_Routine
 
 

@@ -457,6 +457,8 @@ PROC_ERR:
         ' The message shows the last code reached, which tells you which step failed: "1000053a"
         ' means the reseller file read, "1000061A" means the ACT! field setup.
         MsgBox("Error " + strResellerConfiguration + " on Form Load. Error: " + Err.Description)
+        ' A failed read of the reseller file would leave file number 1 open.
+        FileClose(1)
     End Sub
 
     ''' <summary>
@@ -655,7 +657,8 @@ PROC_ERR:
 
         t0 = Microsoft.VisualBasic.DateAndTime.Timer
         Do While Microsoft.VisualBasic.DateAndTime.Timer < t0 + nseconds
-
+            ' Timer starts again from 0 at midnight.
+            If Microsoft.VisualBasic.DateAndTime.Timer < t0 Then t0 = t0 - 86400
             System.Windows.Forms.Application.DoEvents()
         Loop
 

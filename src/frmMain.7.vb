@@ -307,6 +307,7 @@ L0:
         Exit Sub
 L1:
         MsgBox("Error on Add ACT Users To User Database. Error: " & Err.Description)
+        Close_Records(RecFM)
         Resume L0
 
     End Sub
@@ -446,6 +447,7 @@ L1:
 
         Catch excError As Exception
             MsgBox("Error on Remove Outlook Property. Error: " & Err.Description)
+            Close_Records(RecFM)
         Finally
 
             RecFM = Nothing
@@ -521,6 +523,7 @@ L0:
         Exit Sub
 L1:
         MsgBox("Error on Update ACT! Field Map. Error: " & Err.Description)
+        Close_Records(RecFM)
         Resume L0
     End Sub
 
@@ -579,6 +582,7 @@ L0:
         Exit Sub
 L1:
         MsgBox("Error on Update ACT! Field Map. Error: " & Err.Description)
+        Close_Records(RecFM)
         Resume L0
 
     End Sub

@@ -183,6 +183,7 @@ EndSub:
         Exit Sub
 Display_Err_Msg:
         MsgBox("Error on Retrieve Overall Database Settings. Error: " & Err.Description)
+        Call Close_Records(Database_Setting_Recordset)
         Resume EndSub
 
     End Sub
@@ -424,6 +425,7 @@ EndSub:
 
 Display_Err_Msg:
         MsgBox("Error on Update_User_Settings. Error: " & Err.Description)
+        Call Close_Records(User_Recordset)
         Resume EndSub
 
     End Sub

@@ -118,6 +118,7 @@ Resume_Next:
 		
 Err_Handler: 
 		MsgBox("Error on Update_User_Settings. Error: " & Err.Description)
+		Close_Records(Data_Set)
 		Resume Resume_Next
 		
 	End Sub
@@ -504,6 +505,7 @@ Exit_Routine:
 
 Err_Handler:
         MsgBox("Failed retrieving Activities folder. Error: " & Err.Description)
+        Close_Records(Data_Set)
         Resume Exit_Routine
 
     End Sub
@@ -678,6 +680,7 @@ Exit_Routine:
 
 Err_Handler:
         MsgBox("Failed retrieving Tasks folder. Error: " & Err.Description)
+        Close_Records(Data_Set)
         Resume Exit_Routine
     End Sub
 
