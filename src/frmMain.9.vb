@@ -118,6 +118,7 @@ Resume_Next:
 		
 Err_Handler: 
 		MsgBox("Error on Update_User_Settings. Error: " & Err.Description)
+		Close_Records(Data_Set)
 		Resume Resume_Next
 		
 	End Sub
@@ -324,7 +325,7 @@ Err_Handler:
 
         On Error GoTo Err_Handler
 
-        ' The license and database checks run before Outlook is started or anything is written.
+        ' The license, database and user checks run before Outlook is started or anything is written.
         If bolValidLicense = False Then
             MsgBox("License has expired. Returning to main menu...")
             Exit Sub
@@ -335,7 +336,10 @@ Err_Handler:
             Exit Sub
         End If
 
-        If Len(txtCurrentUserID.Text) = 0 Then MsgBox("You must first select a user.")
+        If Len(txtCurrentUserID.Text) = 0 Then
+            MsgBox("You must first select a user.")
+            Exit Sub
+        End If
 
         StatusBar1.Panels(0).Text = "Starting Outlook"
 
@@ -501,6 +505,7 @@ Exit_Routine:
 
 Err_Handler:
         MsgBox("Failed retrieving Activities folder. Error: " & Err.Description)
+        Close_Records(Data_Set)
         Resume Exit_Routine
 
     End Sub
@@ -526,7 +531,10 @@ Err_Handler:
             Exit Sub
         End If
 
-        If Len(txtCurrentUserID.Text) = 0 Then MsgBox("You must first select a user.")
+        If Len(txtCurrentUserID.Text) = 0 Then
+            MsgBox("You must first select a user.")
+            Exit Sub
+        End If
 
         StatusBar1.Panels(0).Text = "Starting Outlook"
 
@@ -672,6 +680,7 @@ Exit_Routine:
 
 Err_Handler:
         MsgBox("Failed retrieving Tasks folder. Error: " & Err.Description)
+        Close_Records(Data_Set)
         Resume Exit_Routine
     End Sub
 
