@@ -35,19 +35,20 @@ Public Class frmSelectGroup
         ' Levels are filled in rising order from 0, so a parent node is in the tree before its
         ' children look it up.
         Do
+            ' LevelFound stays True after a pass only when no group is at that level, which ends
+            ' the loop (at once for an empty list).
+            LevelFound = True
             For Each CurrentGroup In GroupList
-                ' LevelFound is reset for each group, so after a pass it reflects only the last
-                ' group in the list.
-                LevelFound = True
                 If CurrentGroup.HierarchyLevel = Hierarchy Then
                     LevelFound = False
                     If CurrentGroup.HierarchyLevel = 0 Then
                         ' A failure while adding one group is cleared, and the loop moves on to
                         ' the next group.
                         On Error Resume Next
-                        TreeNodeParent = TreeViewGroup.Nodes.Add(CurrentGroup.Name)
-                        ' The ID is kept as a string in Tag. Find_Tree_Group_Node matches ParentID
-                        ' strings against it, and SelectGroup_Click copies it to txtGroupID.
+                        TreeNodeParent = TreeViewGroup.Nodes.Add(CurrentGroup.ID.ToString, CurrentGroup.Name)
+                        ' The ID is kept as a string in the node's key and Tag. Find_Tree_Group_Node
+                        ' looks ParentID strings up by key, and SelectGroup_Click copies Tag to
+                        ' txtGroupID.
                         TreeNodeParent.Tag = CurrentGroup.ID.ToString
                         If Err.Number <> 0 Then
                             Err.Clear()
@@ -56,7 +57,7 @@ Public Class frmSelectGroup
                     Else
                         On Error Resume Next
                         TreeNodeParent = Find_Tree_Group_Node(CurrentGroup.ParentID.ToString)
-                        TreeNodeLevel = TreeNodeParent.Nodes.Add(CurrentGroup.Name)
+                        TreeNodeLevel = TreeNodeParent.Nodes.Add(CurrentGroup.ID.ToString, CurrentGroup.Name)
                         TreeNodeLevel.Tag = CurrentGroup.ID.ToString
                         If Err.Number <> 0 Then
                             Err.Clear()
@@ -75,14 +76,14 @@ PROC_ERR:
     End Sub
 
     ''' <summary>
-    ''' Only root nodes are searched. When no tag matches, a new node that belongs to no tree is
-    ''' returned, so the caller never receives Nothing.
+    ''' Nodes at every level are searched by key. When no tag matches, a new node that belongs to
+    ''' no tree is returned, so the caller never receives Nothing.
     ''' </summary>
     Private Function Find_Tree_Group_Node(ByVal TreeNodeID As String) As System.Windows.Forms.TreeNode
         Dim TreeNode1 As New TreeNode
         Dim FindRecord As TreeNode
         Find_Tree_Group_Node = TreeNode1
-        For Each FindRecord In TreeViewGroup.Nodes
+        For Each FindRecord In TreeViewGroup.Nodes.Find(TreeNodeID, True)
             If TreeNodeID = FindRecord.Tag Then
                 Find_Tree_Group_Node = FindRecord
                 Exit Function

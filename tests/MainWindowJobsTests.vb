@@ -167,6 +167,35 @@ Public Class MainWindowJobsTests
         Assert.AreEqual(2, Settings_Value("Users", "UserName", "Pat Sales", "Conversion_Type"))
     End Sub
 
+    ''' <summary>Groups two and three levels deep are listed under their parents; a database
+    ''' without groups lists none.</summary>
+    <Test> Public Sub Select_Group_Lists_Deeper_Subgroups_And_An_Empty_Group_List(<Values(True, False)> bolGroups As Boolean)
+        Dim strGroups = "<group id='a0000000-0000-4000-8000-000000000006' name='North' parent='a0000000-0000-4000-8000-000000000003' />" &
+                        "<group id='a0000000-0000-4000-8000-000000000007' name='Lakes' parent='a0000000-0000-4000-8000-000000000006' />"
+        Dim strPad = File.ReadAllText(PadPath)
+        If bolGroups Then
+            File.WriteAllText(PadPath, strPad.Replace("</groups>", strGroups & "</groups>"))
+        Else
+            File.WriteAllText(PadPath, System.Text.RegularExpressions.Regex.Replace(strPad, "<groups>.*</groups>", "<groups></groups>", System.Text.RegularExpressions.RegexOptions.Singleline))
+        End If
+        Dim frm = Start_Program()
+        Select_User("Pat Sales")
+        Show_Tab_Of(frm.ComboConversionType)
+        frm.ComboConversionType.SelectedIndex = 2
+        frm.SelectGroup.PerformClick()
+
+        Dim tree = Application.OpenForms.OfType(Of frmSelectGroup).Single().TreeViewGroup
+        If bolGroups Then
+            Dim nodProspects = tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Prospects")
+            Assert.AreEqual("North", nodProspects.Nodes.Cast(Of TreeNode).Single().Text)
+            Assert.AreEqual("Lakes", nodProspects.Nodes(0).Nodes.Cast(Of TreeNode).Single().Text)
+        Else
+            Assert.AreEqual(0, tree.Nodes.Count)
+        End If
+        Dim lstErrors = GlobalVariables.frmStatusFormDisplay.listErrorWarnings.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)
+        Assert.That(lstErrors, Has.None.Contains("Error on selection of groups"))
+    End Sub
+
     <Test> Public Sub Folder_Pickers_Store_Folders_Of_Their_Kind_With_Their_Sync_Tables()
         Dim frm = Start_Program()
         GlobalVariables.bolValidLicense = True
