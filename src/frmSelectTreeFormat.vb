@@ -162,8 +162,8 @@ Public Class frmSelectTreeFormat
         If olFolder Is Nothing Then Exit Sub
 
         ' Folders.Item raises when no subfolder has that name. The error is cleared and the folder
-        ' is created instead. 10, 9 and 13 are the Outlook default folder types for contacts,
-        ' calendar and tasks.
+        ' is created instead. After each lookup errors go to Create_Tree_Error again. 10, 9 and 13
+        ' are the Outlook default folder types for contacts, calendar and tasks.
         On Error Resume Next
         ContactFolderFound = olFolder.Folders.Item(ContactParent.Text)
         If Err.Number Then
@@ -187,6 +187,7 @@ Public Class frmSelectTreeFormat
             On Error GoTo Create_Tree_Error
             TaskFolderFound = olFolder.Folders.Add(TaskParent.Text, 13)
         End If
+        On Error GoTo Create_Tree_Error
 
         rstUsers = New ADODB.Recordset
         Open_Records("Users", ADODB.CursorLocationEnum.adUseClient, "Select Contact Folder: 2", rstUsers)
@@ -250,6 +251,7 @@ Public Class frmSelectTreeFormat
                             On Error GoTo Create_Tree_Error
                             UserTaskFolder = TaskFolderFound.Folders.Add(TaskFolderNode.Text, 13)
                         End If
+                        On Error GoTo Create_Tree_Error
 
                         rstUsers.Fields("Todo_Folder_Name").Value = UserTaskFolder.Name
                         rstUsers.Fields("Todo_Folder_EntryID").Value = UserTaskFolder.EntryID
@@ -272,6 +274,7 @@ Public Class frmSelectTreeFormat
                             On Error GoTo Create_Tree_Error
                             UserCalendarFolder = CalendarFolderFound.Folders.Add(CalendarFolderNode.Text, 9)
                         End If
+                        On Error GoTo Create_Tree_Error
 
 
                         For Each TaskFolderNode In TaskParent.Nodes
@@ -285,6 +288,7 @@ Public Class frmSelectTreeFormat
                             On Error GoTo Create_Tree_Error
                             UserTaskFolder = TaskFolderFound.Folders.Add(TaskFolderNode.Text, 13)
                         End If
+                        On Error GoTo Create_Tree_Error
 
                         rstUsers.Fields("Calendar_Folder_Name").Value = UserCalendarFolder.Name
                         rstUsers.Fields("Calendar_Folder_EntryID").Value = UserCalendarFolder.EntryID

@@ -270,6 +270,23 @@ Public Class ToolsJobsTests
         Next
         Assert.AreEqual({"IPM.Contact", "IPM.Appointment", "IPM.Task"}, {"Contacts", "Calendar", "Tasks"}.Select(Function(s) Store_Folder("Export\" & s).@DefaultMessageClass))
     End Sub
+
+    <Test> Public Sub Folder_Tree_With_No_Users_Reports_A_Failure_Also_Where_Tasks_Exists()
+        Write_Store()
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Personal Folders")
+        ' No ACT! database chosen yet, so no user is listed or stored.
+        Settings_Value("Database_Setting", Nothing, Nothing, "Database", "")
+        Start_Program()
+        GlobalVariables.bolValidLicense = True
+        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t)
+                                                        t.NextAction.PerformClick()
+                                                        t.Close()
+                                                    End Sub))
+        Main.MenuItem2.PerformClick()
+
+        Assert.That(Dialogs, Has.Some.Contains("Failed setup of Outlook Tree"))
+        Assert.That(Dialogs, Has.None.Contains("Successfully created and mapped the folders."))
+    End Sub
 #End Region
 
 #Region "Licence and About"
