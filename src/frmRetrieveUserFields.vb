@@ -101,6 +101,8 @@ Partial Friend Class frmRetrieveUserFields
         End If
 
         Call Me.Activate()
+        ' The folder's store is kept with each contact, so a contact in another store is found.
+        strStoreID = ContactFolder.StoreID
 
         Me.CancelRetrieve.Text = "Stop"
         bolListingContacts = True
@@ -194,7 +196,7 @@ TrapErrors:
                         Current_Form.SubItems(1).Text = "b"
                     Case 7
                         Current_Form.SubItems(1).Text = "t"
-                    Case 1
+                    Case 11
                         Current_Form.SubItems(1).Text = "k"
                     Case 12
                         Current_Form.SubItems(1).Text = "n"
@@ -269,5 +271,6 @@ TrapErrors:
 
 TrapErrors:
         MsgBox("Error: " & Function_name & " on " & "Item click. Error: " & Err.Description)
+        Call Close_Records(rsUserFields)
     End Sub
 End Class

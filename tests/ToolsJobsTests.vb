@@ -109,9 +109,13 @@ Public Class ToolsJobsTests
         Assert.IsFalse(frm.ListNewOutlookFields.Items.Contains(region))
     End Sub
 
-    <Test> Public Sub Retrieve_Adds_The_User_Fields_Of_An_Outlook_Contact()
+    <Test> Public Sub Retrieve_Adds_The_User_Fields_Of_An_Outlook_Contact(<Values("Contacts", "Archive\Contacts")> strFolder As String)
         Write_Store()
-        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Contacts")
+        ' A second store, Archive, with a contacts folder of its own.
+        File.WriteAllText(WorkDir & "OutlookStore.xml", File.ReadAllText(WorkDir & "OutlookStore.xml").Replace("</OutlookStore>",
+            "<Folder Name='Archive' EntryID='ARCHIVE' StoreID='S2' DefaultMessageClass='IPM.Note'><Folder Name='Contacts' EntryID='OLD' StoreID='S2' DefaultMessageClass='IPM.Contact'>" &
+            "<ContactItem EntryID='C9'><Property Name='LastName' Value='Berg' /><UserProperty Name='Region' Type='1' /><UserProperty Name='Visited' Type='5' /></ContactItem></Folder></Folder></OutlookStore>"))
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", strFolder)
         Dim frm = Start_Program()
         Show_Tab_Of(frm.ListNewOutlookFields)
         Answers.Enqueue("OK")

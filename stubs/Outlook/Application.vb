@@ -72,13 +72,15 @@ Namespace Outlook
         End Function
 
         ''' <summary>
-        ''' The item with that EntryID in any store, or Nothing.
+        ''' The item with that EntryID, or Nothing. As in Outlook, without a StoreID only the default
+        ''' store (the first) is searched.
         ''' </summary>
         Public Function GetItemFromID(ByVal EntryIDItem As String, Optional ByVal EntryIDStore As Object = Nothing) As Object
             Dim elmItem As XmlElement
 
             elmItem = Find_By_EntryID(EntryIDItem, False)
             If elmItem Is Nothing Then Return Nothing
+            If Len(EntryIDStore) = 0 AndAlso DirectCast(elmItem.ParentNode, XmlElement).GetAttribute("StoreID") <> Store().DocumentElement("Folder").GetAttribute("StoreID") Then Return Nothing
             GetItemFromID = Read_Item(elmItem)
         End Function
 
