@@ -60,6 +60,7 @@ Friend Class frmAddOutlookUserProperty
 					' The type box is a free-text dropdown, so typed values land here.
 					Case Else
 						MsgBox("Invalid Type Chosen")
+						Close_Records(Outlook_Fields)
 						Exit Sub
 				End Select
 				Outlook_Fields.Update()

@@ -10,8 +10,8 @@ Public Class frmAddUserToList
 
     Private Sub SelectDatabase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectDatabase.Click
 
-        ' Any error, such as a selected row with under four columns, ends the click silently via
-        ' L1.
+        ' Any error, such as a selected row with under four columns, is shown and ends the click
+        ' via L1.
         On Error GoTo L1
 
         If bolValidLicense = False Then
@@ -28,6 +28,7 @@ Public Class frmAddUserToList
 L0:
         Exit Sub
 L1:
+        MsgBox("Error on Select Database. Error: " & Err.Description)
         Resume L0
     End Sub
 

@@ -237,7 +237,7 @@ Err_Handler:
                     Case 2
                         'Group selection.
                         If User_Database_Settings(I).strGroupID = rstUsersData.Fields("Conversion_Group_ID").Value And _
-                            User_Database_Settings(I).bolIncludeSubgroups = rstUsersData.Fields("Conversion_Group_Subgroup").Value Then
+                            User_Database_Settings(I).bolIncludeSubgroups = rstUsersData.Fields("Conversion_Group_Subgroups").Value Then
                             bolOKToAdd = False
                             Should_A_New_User_Be_Added = bolOKToAdd
                             Exit Function

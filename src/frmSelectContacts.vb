@@ -100,7 +100,7 @@ Partial Friend Class frmSelectContacts
 
       If My.Computer.FileSystem.FileExists(frmMainInterface.txtDatabase.Text) = False Then
         MsgBox("Database does not exist in the path. Cannot list.")
-        Exit Sub
+        GoTo GOCLOSETABLE
       End If
 
       bolIncludePrivateContacts = rsCheckit.Fields("Convert_Private_Contacts").Value
