@@ -109,9 +109,13 @@ Public Class ToolsJobsTests
         Assert.IsFalse(frm.ListNewOutlookFields.Items.Contains(region))
     End Sub
 
-    <Test> Public Sub Retrieve_Adds_The_User_Fields_Of_An_Outlook_Contact()
+    <Test> Public Sub Retrieve_Adds_The_User_Fields_Of_An_Outlook_Contact(<Values("Contacts", "Archive\Contacts")> strFolder As String)
         Write_Store()
-        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Contacts")
+        ' A second store, Archive, with a contacts folder of its own.
+        File.WriteAllText(WorkDir & "OutlookStore.xml", File.ReadAllText(WorkDir & "OutlookStore.xml").Replace("</OutlookStore>",
+            "<Folder Name='Archive' EntryID='ARCHIVE' StoreID='S2' DefaultMessageClass='IPM.Note'><Folder Name='Contacts' EntryID='OLD' StoreID='S2' DefaultMessageClass='IPM.Contact'>" &
+            "<ContactItem EntryID='C9'><Property Name='LastName' Value='Berg' /><UserProperty Name='Region' Type='1' /><UserProperty Name='Visited' Type='5' /></ContactItem></Folder></Folder></OutlookStore>"))
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", strFolder)
         Dim frm = Start_Program()
         Show_Tab_Of(frm.ListNewOutlookFields)
         Answers.Enqueue("OK")
@@ -287,6 +291,23 @@ Public Class ToolsJobsTests
                              "Todo_Folder_EntryID", "User_Tasks_Database"}.Select(Function(s) Settings_Value("Users", "UserName", strUser, s)), strUser)
         Next
         Assert.AreEqual({"IPM.Contact", "IPM.Appointment", "IPM.Task"}, {"Contacts", "Calendar", "Tasks"}.Select(Function(s) Store_Folder("Export\" & s).@DefaultMessageClass))
+    End Sub
+
+    <Test> Public Sub Folder_Tree_With_No_Users_Reports_A_Failure_Also_Where_Tasks_Exists()
+        Write_Store()
+        Environment.SetEnvironmentVariable("OUTLOOK_PICKFOLDER", "Personal Folders")
+        ' No ACT! database chosen yet, so no user is listed or stored.
+        Settings_Value("Database_Setting", Nothing, Nothing, "Database", "")
+        Start_Program()
+        GlobalVariables.bolValidLicense = True
+        Answers.Enqueue(Use(Of frmSelectTreeFormat)(Sub(t)
+                                                        t.NextAction.PerformClick()
+                                                        t.Close()
+                                                    End Sub))
+        Main.MenuItem2.PerformClick()
+
+        Assert.That(Dialogs, Has.Some.Contains("Failed setup of Outlook Tree"))
+        Assert.That(Dialogs, Has.None.Contains("Successfully created and mapped the folders."))
     End Sub
 #End Region
 
