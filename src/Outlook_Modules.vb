@@ -11,7 +11,7 @@ Module Outlook_Modules
     Public Function Start_Outlook(ByVal strProfileName As String, ByVal strProfilePassword As String) As Boolean
         ' This routine Start the Outlook Application
         On Error Resume Next
-        Dim bError_In_Resume_Routine As Boolean
+        Dim bOutlook_Already_Running As Boolean
         Dim iCount As Integer
         iCount = 0
         On Error Resume Next
@@ -20,12 +20,12 @@ Module Outlook_Modules
         gOutlookApplication = VB.GetObject(, "Outlook.Application")
         If gOutlookApplication Is Nothing Then
             Err.Clear()
-            ' Only reached when no running instance was found. The flag records that this call
-            ' created the instance, and only then is a logon attempted.
+            ' Only reached when no running instance was found. The flag records whether Outlook
+            ' was already running; only an instance this call created gets a logon.
             gOutlookApplication = VB.CreateObject("Outlook.Application")
-            bError_In_Resume_Routine = False
+            bOutlook_Already_Running = False
         Else
-            bError_In_Resume_Routine = True
+            bOutlook_Already_Running = True
         End If
         If gOutlookApplication Is Nothing Then
             ' Err was cleared before CreateObject, so the description shown is the CreateObject
@@ -51,7 +51,7 @@ Module Outlook_Modules
         ' Logon runs only for an instance started here. An Outlook that was already running is
         ' used with whatever session it has. A profile name that is Nothing or empty also skips
         ' the logon.
-        If Not bError_In_Resume_Routine Then
+        If Not bOutlook_Already_Running Then
             If Not strProfileName Is Nothing Then
                 If strProfileName.Length > 0 Then
                     gOutlookNamespace.Logon(strProfileName, strProfilePassword, False, False)
