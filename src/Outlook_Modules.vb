@@ -842,7 +842,7 @@ L1:
         On Error GoTo L1
         iNumber_Outlook_Fields = 0
         ReDim Outlook_Fields_To_Convert(0)
-        Call Open_Records("Field_Match", 3, "Setup Global Array of Fields to convert", rsAct_To_Outlook_Field_Match_Records)
+        Call Open_Records("Field_Match", ADODB.CursorLocationEnum.adUseClient, "Setup Global Array of Fields to convert", rsAct_To_Outlook_Field_Match_Records)
 
         Do While Not rsAct_To_Outlook_Field_Match_Records.EOF
 
