@@ -292,7 +292,6 @@ L1:
     ''' </summary>
     Public Sub Set_Outlook_Field(ByRef strOutlookField As Object, ByRef strFieldValue As Object, ByRef OutlookContactItem As Object)
         On Error GoTo L1
-        Dim dTime As Date
         Select Case strOutlookField
             Case "Account"
                 OutlookContactItem.Account = strFieldValue
@@ -308,8 +307,7 @@ L1:
                 OutlookContactItem.AssistantTelephoneNumber = strFieldValue
             Case "Birthday"
                 If IsDate(strFieldValue) Then
-                    dTime = Convert.ToDateTime(strFieldValue)
-                    OutlookContactItem.Birthday = dTime
+                    OutlookContactItem.Birthday = Convert.ToDateTime(strFieldValue)
                 End If
             Case "Business2TelephoneNumber"
                 OutlookContactItem.Business2TelephoneNumber = strFieldValue
