@@ -174,17 +174,17 @@ Module actLOGIN
             itmX.Tag = "-:::-" & oneFieldAttrib.Name & "-:::-"
             ' Several type numbers share a code, and any number not listed falls back to "s".
             Select Case oneFieldAttrib.ACTFieldType
-                Case 1
+                Case ACT_Field_Types.ACT_Character
                     itmX.SubItems(1).Text = "s"
-                Case 7
+                Case ACT_Field_Types.ACT_Number
                     itmX.SubItems(1).Text = "n"
-                Case 8
+                Case ACT_Field_Types.ACT_Currency
                     itmX.SubItems(1).Text = "n"
-                Case 12
+                Case ACT_Field_Types.ACT_DateTime
                     itmX.SubItems(1).Text = "d"
-                Case 10
+                Case ACT_Field_Types.ACT_Date
                     itmX.SubItems(1).Text = "d"
-                Case 11
+                Case ACT_Field_Types.ACT_Time
                     itmX.SubItems(1).Text = "d"
                 Case 17
                     itmX.SubItems(1).Text = "s"
