@@ -425,25 +425,25 @@ L1:
         itmX.SubItems.Add("")
         strLocation = "AOF 1002"
         Select Case strType
-            Case 1
+            Case olText
                 itmX.SubItems(1).Text = "s"
-            Case 3
+            Case olNumber
                 itmX.SubItems(1).Text = "n"
-            Case 5
+            Case olDateTime
                 itmX.SubItems(1).Text = "d"
-            Case 6
+            Case olYesNo
                 itmX.SubItems(1).Text = "b"
-            Case 7
+            Case olDuration
                 itmX.SubItems(1).Text = "t"
-            Case 1
+            Case olKeywords
                 itmX.SubItems(1).Text = "k"
-            Case 12
+            Case olPercent
                 itmX.SubItems(1).Text = "n"
-            Case 14
+            Case olCurrency
                 itmX.SubItems(1).Text = "n"
-            Case 18
+            Case olFormula
                 itmX.SubItems(1).Text = "f"
-            Case 19
+            Case olCombination
                 itmX.SubItems(1).Text = "m"
         End Select
         strLocation = "AOF 1003"
