@@ -571,18 +571,18 @@ L1:
     ''' the list item whose tag matches. Requery after Update refreshes the shared recordset before
     ''' the next call adds to it.
     ''' </summary>
-    Private Sub Add_Field_Match_To_Database(ByVal iACT_Field_Number As String, ByVal strOutlookFieldName As String, ByRef rstMyFieldsMatch As Recordset, _
-        ByVal strOurlookFieldType As String, ByVal bolUserDefinedField As Boolean)
+    Private Sub Add_Field_Match_To_Database(ByVal strACT_Field_Number As String, ByVal strOutlookFieldName As String, ByRef rstMyFieldsMatch As Recordset, _
+        ByVal strOutlookFieldType As String, ByVal bolUserDefinedField As Boolean)
         On Error GoTo L2
 
         Dim iX As Integer
         Dim strACTFieldName As String
-        Dim strMYACT_Field_Number As String
+        Dim strACT_Field_Number_Tag As String
 
-        strMYACT_Field_Number = "-:::-" & iACT_Field_Number & "-:::-"
+        strACT_Field_Number_Tag = "-:::-" & strACT_Field_Number & "-:::-"
 
         For iX = 0 To frmMainInterface.ListFieldsToConvert.Items.Count - 1
-            If (strMYACT_Field_Number = frmMainInterface.ListFieldsToConvert.Items(iX).Tag) Then
+            If (strACT_Field_Number_Tag = frmMainInterface.ListFieldsToConvert.Items(iX).Tag) Then
                 strACTFieldName = frmMainInterface.ListFieldsToConvert.Items(iX).Text
                 Exit For
             End If
@@ -594,9 +594,9 @@ L1:
 
         rstMyFieldsMatch.AddNew()
         rstMyFieldsMatch.Fields("ACT_Field_Name").Value = strACTFieldName
-        rstMyFieldsMatch.Fields("ACT_Field_Number").Value = iACT_Field_Number
+        rstMyFieldsMatch.Fields("ACT_Field_Number").Value = strACT_Field_Number
         rstMyFieldsMatch.Fields("Outlook_Field_Name").Value = strOutlookFieldName
-        rstMyFieldsMatch.Fields("Field_Type").Value = strOurlookFieldType
+        rstMyFieldsMatch.Fields("Field_Type").Value = strOutlookFieldType
         rstMyFieldsMatch.Fields("Outlook_User_Defined_Field").Value = bolUserDefinedField
         rstMyFieldsMatch.Update()
         rstMyFieldsMatch.Requery()
