@@ -15,8 +15,8 @@ Module Database_Access_Routines
 
         On Error GoTo Error_Routine
 
-        Dim SQL As String
-        SQL = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + MainSyncDBPath + ";Persist Security Info=False;"
+        Dim strConnection As String
+        strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + MainSyncDBPath + ";Persist Security Info=False;"
 
         With rstRecords
             ' State 1 is adStateOpen. A pending edit is cancelled first because closing a
@@ -25,7 +25,7 @@ Module Database_Access_Routines
                 If Not .EOF Then .CancelUpdate()
                 .Close()
             End If
-            .ActiveConnection = SQL
+            .ActiveConnection = strConnection
             .CursorLocation = adUseClient_Or_Server
             .CursorType = CursorTypeEnum.adOpenKeyset
             .LockType = LockTypeEnum.adLockOptimistic
@@ -331,9 +331,9 @@ eSetIndex:
         'STATUS: This routine opens a recordset with a given query and closes it, returning 1 on success and -1 after reporting the error, as Open_Records does.
         Dim rstRecords As New Recordset
         On Error GoTo ErrorHandler
-        Dim SQL As String
+        Dim strConnection As String
 
-        SQL = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + MainSyncDBPath + ";Persist Security Info=False;"
+        strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + MainSyncDBPath + ";Persist Security Info=False;"
 
         With rstRecords
 
@@ -341,7 +341,7 @@ eSetIndex:
                 If Not .EOF Then .CancelUpdate()
                 .Close()
             End If
-            .ActiveConnection = SQL
+            .ActiveConnection = strConnection
             .CursorLocation = CursorLocationEnum.adUseServer
             .CursorType = CursorTypeEnum.adOpenKeyset
             .LockType = LockTypeEnum.adLockOptimistic
