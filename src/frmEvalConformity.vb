@@ -19,14 +19,11 @@ Public Class frmEvalConformity
         System.Diagnostics.Process.Start(Replace("http://www.calratro.example/product-suggest-calratro.htm?product=" & System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & "&version=" & System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileVersion, " ", "%20"))
     End Sub
 
-    ''' <summary>
-    ''' The Handles clauses wire these handlers to Purchase and Contact, whatever their names say.
-    ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Purchase.Click
+    Private Sub Purchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Purchase.Click
         System.Diagnostics.Process.Start(Reseller_Pages.strReseller_Product_Page)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Contact.Click
+    Private Sub Contact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Contact.Click
         System.Diagnostics.Process.Start("http://www.calratro.example/contactus-calratro.htm")
     End Sub
 End Class

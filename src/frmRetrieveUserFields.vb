@@ -150,7 +150,7 @@ Partial Friend Class frmRetrieveUserFields
 TrapErrors:
         MsgBox("Error on FrmRetrieveUserFields, Load: " & Function_name & " on " & "Form load. Error: " & Err.Description)
     End Sub
-    Private Sub ListContacts_ItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListNewContacts.Click
+    Private Sub ListNewContacts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListNewContacts.Click
         Dim Function_name As String
         Dim intloop As Integer
         Dim Current_Form As ListViewItem

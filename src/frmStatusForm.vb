@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Friend Class frmStatusForm
     Inherits System.Windows.Forms.Form
-    Private Sub Picture1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PictureStop.Click
+    Private Sub PictureStop_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PictureStop.Click
         Dim result As Integer
         result = MsgBox("Do you want to cancel the conversion?", MsgBoxStyle.YesNo)
 
