@@ -18,13 +18,13 @@ Public Class frmEnterProfile
 
     Private Sub Test_Profile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Test_Profile.Click
         Dim intOutlook_Profile_Length As Integer
-        Dim intErrorNumber As Integer
+        Dim intAnswer As Integer
 
         ' Cancel leaves before any running Outlook instance is touched.
-        intErrorNumber = MsgBox("To test the application, please close Outlook and any software that runs Outlook." & Chr(13) & Chr(10) & _
+        intAnswer = MsgBox("To test the application, please close Outlook and any software that runs Outlook." & Chr(13) & Chr(10) & _
                                 "Once you have cleared all the applications, Run the Task Manager and make sure that no application name OUTLOOK.EXE exists.", MsgBoxStyle.OkCancel)
 
-        If intErrorNumber = MsgBoxResult.Cancel Then
+        If intAnswer = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 
