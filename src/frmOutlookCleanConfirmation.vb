@@ -25,12 +25,12 @@ Public Class frmOutlookCleanConfirmation
 
     Private Sub ListUsersConfirmed_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListUsersConfirmed.KeyUp
         'This routine here is for capturing the user pressing the delete key on the form.
-        If e.KeyValue = 46 Then 'Delete key hit.
+        If e.KeyValue = Keys.Delete Then 'Delete key hit.
             'Remove the item selected in the list view.
             For i As Integer = ListUsersConfirmed.SelectedItems.Count - 1 To 0 Step -1
                 ' Walk backwards because each Remove shrinks SelectedItems. A forward loop would
                 ' skip items or index past the end.
-                DirectCast(ListUsersConfirmed.SelectedItems(i), ListViewItem).Remove()
+                ListUsersConfirmed.SelectedItems(i).Remove()
             Next
 
         End If
