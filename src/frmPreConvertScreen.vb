@@ -54,7 +54,7 @@ Public Class frmPreConvertScreen
         ' runs leave no entries behind.
         ReDim User_Database_Settings(0)
         'Build the record of which users to process.
-        Open_Records("Users", 2, "Process Users", rstUsers)
+        Open_Records("Users", ADODB.CursorLocationEnum.adUseServer, "Process Users", rstUsers)
         ' strMessage records the last stage reached, so the error text tells which block of field
         ' reads failed.
         strMessage = "P10001"
@@ -67,7 +67,7 @@ Public Class frmPreConvertScreen
                 ' The index must be set before Seek. With no matching row the cursor is left off a
                 ' record, so the field reads below raise an error and end the whole run through
                 ' Err_Handler.
-                .Seek(strCurrentUserRecord, 1)
+                .Seek(strCurrentUserRecord, ADODB.SeekEnum.adSeekFirstEQ)
 
                 Total_User_Database_Settings = Total_User_Database_Settings + 1
                 ' The array grows by one per listed user, so it always holds exactly

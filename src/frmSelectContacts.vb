@@ -86,7 +86,7 @@ Partial Friend Class frmSelectContacts
     strDummy = ""
     On Error GoTo ErrorHandler
 
-    Open_Records("Users", 2, "Display User Information 1", rsCheckit)
+    Open_Records("Users", CursorLocationEnum.adUseServer, "Display User Information 1", rsCheckit)
     ' Seek searches on the current index, so Index must be set first. If the user row is missing,
     ' EOF is true and nothing is listed.
     rsCheckit.Index = "ACT_Unique_ID"
