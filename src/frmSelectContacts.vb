@@ -18,8 +18,8 @@ Partial Friend Class frmSelectContacts
   Dim bolStopListingContacts As Boolean
   Dim MyRecordContactID As String
   Dim bolIncludePrivateContacts As Boolean
-  Dim StrSubgroups As Boolean
-  Dim bolIncludePrivateActivites As Boolean
+  Dim bolIncludeSubgroups As Boolean
+  Dim bolIncludePrivateActivities As Boolean
   Dim bolMatchRecordManager As Boolean
   Dim bolRetrievingList As Boolean
   ' The contacts Create_Calendar_Conversion_Array found, listed by List_Selected_2005Contacts(2, ...).
@@ -73,10 +73,10 @@ Partial Friend Class frmSelectContacts
   Public Sub List_Selected_Contacts_For_User(ByVal strContactID As String)
     Dim bolALLRecords As Boolean
     Dim rsCheckit As ADODB.Recordset
-    Dim lngGroupID As String
+    Dim strGroupID As String
     Dim str2005ContactsPrivate As String
     Dim strDummy As String
-    Dim str2005ContactsSubGroup As String
+    Dim str2005ContactsRecordManager As String
     Dim ACT_Login As GlobalVariables.Login_Record
     Dim Act_UserName As String
     Dim Act_Password As String
@@ -104,7 +104,7 @@ Partial Friend Class frmSelectContacts
       End If
 
       bolIncludePrivateContacts = rsCheckit.Fields("Convert_Private_Contacts").Value
-      bolIncludePrivateActivites = rsCheckit.Fields("Include_Private_Activities").Value
+      bolIncludePrivateActivities = rsCheckit.Fields("Include_Private_Activities").Value
       bolMatchRecordManager = rsCheckit.Fields("Match_Record_Manager_Field").Value
 
       Act_UserName = Check_For_Null(rsCheckit.Fields("UsernameLogin"))
@@ -141,31 +141,31 @@ Partial Friend Class frmSelectContacts
           str2005ContactsPrivate = "Include Private Records: True"
         End If
         If rsCheckit.Fields("Match_Record_Manager_Field").Value = False Then
-          str2005ContactsSubGroup = "Match Record Manager: False"
+          str2005ContactsRecordManager = "Match Record Manager: False"
         Else
-          str2005ContactsSubGroup = "Match Record Manager: True"
+          str2005ContactsRecordManager = "Match Record Manager: True"
         End If
 
         Select Case ComboConversionType.SelectedIndex
           Case 0
-            txtSelectionCriteria.Text = "Convert All" & vbNewLine & str2005ContactsPrivate & vbNewLine & str2005ContactsSubGroup
+            txtSelectionCriteria.Text = "Convert All" & vbNewLine & str2005ContactsPrivate & vbNewLine & str2005ContactsRecordManager
             rsCheckit.Close()
             List_Selected_2005Contacts(0, "", Act_UserName, Act_Password, "")
 
           Case 1
             bolALLRecords = True
             rsCheckit.Close()
-            txtSelectionCriteria.Text = "Convert Calendar Only Contacts." & vbNewLine & str2005ContactsPrivate & vbNewLine & str2005ContactsSubGroup
-            Create_Calendar_Conversion_Array(txtUserSelectedID.Text, bolIncludePrivateActivites, bolIncludePrivateContacts, bolMatchRecordManager)
+            txtSelectionCriteria.Text = "Convert Calendar Only Contacts." & vbNewLine & str2005ContactsPrivate & vbNewLine & str2005ContactsRecordManager
+            Create_Calendar_Conversion_Array(txtUserSelectedID.Text, bolIncludePrivateActivities, bolIncludePrivateContacts, bolMatchRecordManager)
             List_Selected_2005Contacts(2, strDummy, Act_UserName, Act_Password, "")
           Case 2
             ' The group fields are read before Close, which ends access to the row.
-            lngGroupID = rsCheckit.Fields("Conversion_Group_ID").Value
-            StrSubgroups = rsCheckit.Fields("Conversion_Group_Subgroups").Value
-            txtSelectionCriteria.Text = "Convert Group: " & rsCheckit.Fields("Conversion_Group_Name").Value & vbNewLine & str2005ContactsPrivate & vbNewLine & str2005ContactsSubGroup
+            strGroupID = rsCheckit.Fields("Conversion_Group_ID").Value
+            bolIncludeSubgroups = rsCheckit.Fields("Conversion_Group_Subgroups").Value
+            txtSelectionCriteria.Text = "Convert Group: " & rsCheckit.Fields("Conversion_Group_Name").Value & vbNewLine & str2005ContactsPrivate & vbNewLine & str2005ContactsRecordManager
             rsCheckit.Close()
             ListContacts.Items.Clear()
-            List_Selected_2005Contacts(3, strDummy, Act_UserName, Act_Password, lngGroupID)
+            List_Selected_2005Contacts(3, strDummy, Act_UserName, Act_Password, strGroupID)
           Case 3
             txtSelectionCriteria.Text = "No Contact Conversions Selected."
             rsCheckit.Close()
@@ -192,7 +192,7 @@ ErrorHandler:
   ''' Lists the contacts of the user logged on to ACT! (txtUserSelectedID) into ListContacts2
   ''' (Company, Name) and ListContacts (Name, Company): iListType 0 all, 2 the calendar contacts of
   ''' Create_Calendar_Conversion_Array, 3 the members of group strGroupID (and of its subgroups with
-  ''' StrSubgroups); the private-contact and record-manager rules are the form's fields. A Close
+  ''' bolIncludeSubgroups); the private-contact and record-manager rules are the form's fields. A Close
   ''' click stops the listing.
   ''' </summary>
   Public Sub List_Selected_2005Contacts(ByVal iListType As Integer, ByVal strQuery As String, ByVal strACTUsername As String, ByVal strACTPassword As String, ByVal strGroupID As String)
@@ -211,9 +211,9 @@ ErrorHandler:
       Case 2
         Selected_Contacts = Calendar_Conversion_Array
       Case 3
-        Selected_Contacts = Get_Selected_ACT_Contacts(2, MyRecordContactID, strGroupID, StrSubgroups, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
+        Selected_Contacts = Get_Selected_ACT_Contacts(2, MyRecordContactID, strGroupID, bolIncludeSubgroups, bolIncludePrivateContacts, bolIncludePrivateActivities, bolMatchRecordManager)
       Case Else
-        Selected_Contacts = Get_Selected_ACT_Contacts(0, MyRecordContactID, "", False, bolIncludePrivateContacts, bolIncludePrivateActivites, bolMatchRecordManager)
+        Selected_Contacts = Get_Selected_ACT_Contacts(0, MyRecordContactID, "", False, bolIncludePrivateContacts, bolIncludePrivateActivities, bolMatchRecordManager)
     End Select
 
     bolStopListingContacts = False
