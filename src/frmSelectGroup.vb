@@ -17,7 +17,7 @@ Public Class frmSelectGroup
         Dim CurrentGroup As Act.Framework.Groups.Group
 
         Dim Hierarchy As Int32
-        Dim LevelFound As Boolean
+        Dim LevelEmpty As Boolean
 
         Dim TreeNodeLevel As TreeNode
         Dim TreeNodeParent As TreeNode
@@ -31,16 +31,16 @@ Public Class frmSelectGroup
 
         Show()
         Hierarchy = 0
-        LevelFound = False
+        LevelEmpty = False
         ' Levels are filled in rising order from 0, so a parent node is in the tree before its
         ' children look it up.
         Do
-            ' LevelFound stays True after a pass only when no group is at that level, which ends
+            ' LevelEmpty stays True after a pass only when no group is at that level, which ends
             ' the loop (at once for an empty list).
-            LevelFound = True
+            LevelEmpty = True
             For Each CurrentGroup In GroupList
                 If CurrentGroup.HierarchyLevel = Hierarchy Then
-                    LevelFound = False
+                    LevelEmpty = False
                     If CurrentGroup.HierarchyLevel = 0 Then
                         ' A failure while adding one group is cleared, and the loop moves on to
                         ' the next group.
@@ -67,7 +67,7 @@ Public Class frmSelectGroup
                 End If
             Next CurrentGroup
             Hierarchy = Hierarchy + 1
-        Loop While LevelFound = False
+        Loop While LevelEmpty = False
 
         Exit Sub
 
