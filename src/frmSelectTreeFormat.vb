@@ -140,7 +140,7 @@ Public Class frmSelectTreeFormat
         End If
 
         Dim objItem As Object
-        Dim TaskFolderCount As Integer
+        Dim UserNumber As Integer
         Dim bolOutlookStarted As Boolean = False
 
         If Not Start_Outlook(frmMainInterface.txtOutlookProfileName.Text, frmMainInterface.txtOutlookProfilePassword.Text) Then
@@ -194,7 +194,7 @@ Public Class frmSelectTreeFormat
 
         ' Counts the records visited, so it is the 1-based position of the current user. For
         ' example, the third record gets "User3_Tasks".
-        TaskFolderCount = 0
+        UserNumber = 0
 
         Dim CalendarFolderNode As New System.Windows.Forms.TreeNode
         Dim TaskFolderNode As New System.Windows.Forms.TreeNode
@@ -205,7 +205,7 @@ Public Class frmSelectTreeFormat
             ' On an empty recordset MoveFirst would raise, so it is guarded.
             If Not .BOF Then .MoveFirst()
             Do While Not .EOF
-                TaskFolderCount = TaskFolderCount + 1
+                UserNumber = UserNumber + 1
 
                 ' In every layout, contacts are one shared folder with shared contact and history
                 ' tables.
@@ -256,7 +256,7 @@ Public Class frmSelectTreeFormat
                         rstUsers.Fields("Todo_Folder_Name").Value = UserTaskFolder.Name
                         rstUsers.Fields("Todo_Folder_EntryID").Value = UserTaskFolder.EntryID
                         rstUsers.Fields("Todo_Folder_StoreID").Value = UserTaskFolder.StoreID
-                        rstUsers.Fields("User_Tasks_Database").Value = "User" & CStr(TaskFolderCount) & "_Tasks"
+                        rstUsers.Fields("User_Tasks_Database").Value = "User" & CStr(UserNumber) & "_Tasks"
 
                     Case 3
 
@@ -293,11 +293,11 @@ Public Class frmSelectTreeFormat
                         rstUsers.Fields("Calendar_Folder_Name").Value = UserCalendarFolder.Name
                         rstUsers.Fields("Calendar_Folder_EntryID").Value = UserCalendarFolder.EntryID
                         rstUsers.Fields("Calendar_Folder_StoreID").Value = UserCalendarFolder.StoreID
-                        rstUsers.Fields("User_Activities_Database").Value = "User" & CStr(TaskFolderCount) & "_Activities"
+                        rstUsers.Fields("User_Activities_Database").Value = "User" & CStr(UserNumber) & "_Activities"
                         rstUsers.Fields("Todo_Folder_Name").Value = UserTaskFolder.Name
                         rstUsers.Fields("Todo_Folder_EntryID").Value = UserTaskFolder.EntryID
                         rstUsers.Fields("Todo_Folder_StoreID").Value = UserTaskFolder.StoreID
-                        rstUsers.Fields("User_Tasks_Database").Value = "User" & CStr(TaskFolderCount) & "_Tasks"
+                        rstUsers.Fields("User_Tasks_Database").Value = "User" & CStr(UserNumber) & "_Tasks"
 
                 End Select
 
