@@ -63,7 +63,7 @@ Partial Friend Class frmRetrieveUserFields
         Dim intloop As Integer
         Dim Current_Contact As ListViewItem
         Dim ContactFolder As Object
-        Dim OutlookUserFields As Object
+        Dim OutlookFolderItem As Object
         Dim strEntryID As String
         Dim strStoreID As String
 
@@ -114,14 +114,14 @@ Partial Friend Class frmRetrieveUserFields
                 ' Outlook item collections are 1-based, so the loop runs from 1 to Count.
                 For intloop = 1 To ContactFolder.Items.Count
                     StatusBar1.Panels(0).Text = "Contact " & CStr(intloop) & " of " & ContactFolder.Items.Count
-                    OutlookUserFields = ContactFolder.Items.Item(intloop)
+                    OutlookFolderItem = ContactFolder.Items.Item(intloop)
 
                     '--- is it a contact?
-                    If OutlookUserFields.Class = 40 Then
-                        Current_Contact = ListNewContacts.Items.Add(OutlookUserFields.LastName)
-                        Current_Contact.SubItems.Add(OutlookUserFields.FirstName)
+                    If OutlookFolderItem.Class = 40 Then
+                        Current_Contact = ListNewContacts.Items.Add(OutlookFolderItem.LastName)
+                        Current_Contact.SubItems.Add(OutlookFolderItem.FirstName)
                         '--- Then add the contact ID.
-                        Current_Contact.Tag = "-:::-" & OutlookUserFields.EntryID & "-:::-" & strStoreID & "-:::-"
+                        Current_Contact.Tag = "-:::-" & OutlookFolderItem.EntryID & "-:::-" & strStoreID & "-:::-"
                     End If
 
                     ' DoEvents lets a click on Stop be handled during the loop, which then sees
@@ -153,7 +153,7 @@ TrapErrors:
     Private Sub ListNewContacts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListNewContacts.Click
         Dim Function_name As String
         Dim intloop As Integer
-        Dim Current_Form As ListViewItem
+        Dim Current_Userfield As ListViewItem
         Dim strEntryID As String
         Dim strStoreID As String
         Dim ourContact As Object
@@ -179,37 +179,37 @@ TrapErrors:
             OutlookUserDefined = ourContact.UserProperties
             StatusBar1.Panels(0).Text = "There are " & OutlookUserDefined.Count & " outlook user defined properties for " & ListNewContacts.SelectedItems(0).SubItems(1).Text & " " & ListNewContacts.SelectedItems(0).Text
             For intloop = 1 To OutlookUserDefined.Count
-                Current_Form = ListNewUserfields.Items.Add(OutlookUserDefined.Item(intloop).Name)
+                Current_Userfield = ListNewUserfields.Items.Add(OutlookUserDefined.Item(intloop).Name)
                 ' The empty subitem makes SubItems(1) exist. A type with no Case keeps a blank
                 ' tag, which RetrieveUserFields_Click stores as type 1.
-                Current_Form.SubItems.Add("")
+                Current_Userfield.SubItems.Add("")
                 ' These are Outlook user property type codes; the one-letter tag is the only type
                 ' information passed on to RetrieveUserFields_Click.
                 Select Case OutlookUserDefined.Item(intloop).Type
                     Case 1
-                        Current_Form.SubItems(1).Text = "s"
+                        Current_Userfield.SubItems(1).Text = "s"
                     Case 3
-                        Current_Form.SubItems(1).Text = "n"
+                        Current_Userfield.SubItems(1).Text = "n"
                     Case 5
-                        Current_Form.SubItems(1).Text = "d"
+                        Current_Userfield.SubItems(1).Text = "d"
                     Case 6
-                        Current_Form.SubItems(1).Text = "b"
+                        Current_Userfield.SubItems(1).Text = "b"
                     Case 7
-                        Current_Form.SubItems(1).Text = "t"
+                        Current_Userfield.SubItems(1).Text = "t"
                     Case 11
-                        Current_Form.SubItems(1).Text = "k"
+                        Current_Userfield.SubItems(1).Text = "k"
                     Case 12
-                        Current_Form.SubItems(1).Text = "n"
+                        Current_Userfield.SubItems(1).Text = "n"
                     Case 14
-                        Current_Form.SubItems(1).Text = "n"
+                        Current_Userfield.SubItems(1).Text = "n"
                     Case 18
-                        Current_Form.SubItems(1).Text = "f"
+                        Current_Userfield.SubItems(1).Text = "f"
                     Case 19
-                        Current_Form.SubItems(1).Text = "m"
+                        Current_Userfield.SubItems(1).Text = "m"
                 End Select
                 ' Every field starts checked, so all of them are added unless the user unchecks
                 ' some.
-                Current_Form.Checked = True
+                Current_Userfield.Checked = True
             Next intloop
         End If
 
