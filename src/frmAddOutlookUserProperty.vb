@@ -10,7 +10,7 @@ Friend Class frmAddOutlookUserProperty
 		Dim Outlook_Fields As Recordset
 		Outlook_Fields = New Recordset
 		
-		On Error GoTo Err_Renamed
+		On Error GoTo Err_Handler
 		
 		If InStr(txtOutlookUserField.Text, "[") > 0 Or InStr(txtOutlookUserField.Text, "]") > 0 Or InStr(txtOutlookUserField.Text, "_") > 0 Or InStr(txtOutlookUserField.Text, "#") > 0 Then
 			MsgBox("Error: Outlook User Defined Fields may not have a [, ], _, or # in the field name." & vbCrLf & "Enter a different field name.")
@@ -77,7 +77,7 @@ Friend Class frmAddOutlookUserProperty
 StExit: 
 		Exit Sub
 		
-Err_Renamed: 
+Err_Handler: 
 		Close_Records(Outlook_Fields)
 		MsgBox("Error on adding Outlook Field. Error: " & Err.Description)
 		Resume StExit
