@@ -87,15 +87,15 @@ Public Class frmOutlookCleanConfirmation
                     Me.StatusBar1.Panels(1).Text = "Cleaning up Contact Indexes."
                     frmStatusFormDisplay.StatusBar1.Panels(1).Text = "Cleaning up Contact Indexes."
                     ' No WHERE clause, so every row in the user's index table is deleted.
-                    Dim strSelect As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).User_Contacts_Database
-                    Act_On_Records(strSelect, "frmoutlookCleanConfirmation 1003")
+                    Dim strDelete As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).User_Contacts_Database
+                    Act_On_Records(strDelete, "frmoutlookCleanConfirmation 1003")
                 End If
                 'Clean up the history index too.
                 If User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).User_History_Database.Length > 0 Then
                     Me.StatusBar1.Panels(1).Text = "Cleaning up History Indexes."
                     frmStatusFormDisplay.StatusBar1.Panels(1).Text = "Cleaning up History Indexes."
-                    Dim strSelect As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).User_History_Database
-                    Act_On_Records(strSelect, "frmoutlookCleanConfirmation 1003")
+                    Dim strDelete As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).User_History_Database
+                    Act_On_Records(strDelete, "frmoutlookCleanConfirmation 1003")
                 End If
             End If
 
@@ -112,8 +112,8 @@ Public Class frmOutlookCleanConfirmation
                 If User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).strActivitiesDatabaseName.Length > 0 Then
                     Me.StatusBar1.Panels(1).Text = "Cleaning up Calendar Index."
                     frmStatusFormDisplay.StatusBar1.Panels(1).Text = "Cleaning Up Calendar Index."
-                    Dim strSelect As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).strActivitiesDatabaseName
-                    Act_On_Records(strSelect, "frmoutlookClean 4")
+                    Dim strDelete As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).strActivitiesDatabaseName
+                    Act_On_Records(strDelete, "frmoutlookClean 4")
 
                 End If
                 'Clean the Tasks folder.
@@ -127,8 +127,8 @@ Public Class frmOutlookCleanConfirmation
                     'Cleanup the ACT Task Index.
                     Me.StatusBar1.Panels(1).Text = "Cleaning up Todo's Indexes."
                     frmStatusFormDisplay.StatusBar1.Panels(1).Text = "Cleaning Tasks Index."
-                    Dim strSelect As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).strTasksDatabaseName
-                    Act_On_Records(strSelect, "frmoutlookClean 5")
+                    Dim strDelete As String = "Delete * from " & User_Database_Settings(ListUsersConfirmed.Items(NextItem).Tag).strTasksDatabaseName
+                    Act_On_Records(strDelete, "frmoutlookClean 5")
 
                 End If
 
