@@ -80,9 +80,8 @@ PROC_ERR:
     ''' no tree is returned, so the caller never receives Nothing.
     ''' </summary>
     Private Function Find_Tree_Group_Node(ByVal TreeNodeID As String) As System.Windows.Forms.TreeNode
-        Dim TreeNode1 As New TreeNode
         Dim FindRecord As TreeNode
-        Find_Tree_Group_Node = TreeNode1
+        Find_Tree_Group_Node = New TreeNode
         For Each FindRecord In TreeViewGroup.Nodes.Find(TreeNodeID, True)
             If TreeNodeID = FindRecord.Tag Then
                 Find_Tree_Group_Node = FindRecord
