@@ -440,7 +440,7 @@ Local_Error:
     ''' These fields set the database-level flag, not the per-user one, so switching users does not
     ''' trigger a save of them.
     ''' </summary>
-    Private Sub txtACTUsername_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAdminUsername.TextChanged
+    Private Sub txtAdminUsername_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAdminUsername.TextChanged
         If GlobalVariables.bolFirstTimeUp = False Then
             bolDatabaseSettingsChanged = True
         End If

@@ -320,7 +320,7 @@ L1:
 
     End Sub
 
-    Private Sub ListFieldsToConvert_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListFieldsToConvert.Click
+    Private Sub ListFieldsToConvert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListFieldsToConvert.Click
 
         'Make the field darker and the text in black.
         On Error GoTo L1
@@ -371,7 +371,7 @@ L1:
 
     End Sub
 
-    Private Sub ListNewOutlookFields_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListNewOutlookFields.Click
+    Private Sub ListNewOutlookFields_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListNewOutlookFields.Click
 
         Current_Outlook_Item = ListNewOutlookFields.SelectedItems(0)
 

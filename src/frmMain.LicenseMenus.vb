@@ -578,7 +578,7 @@ Err_:
 
     End Sub
 
-    Private Sub txtACTPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtACTUserPassword.TextChanged
+    Private Sub txtACTUserPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtACTUserPassword.TextChanged
 
 
         ' Text placed into the box while bolFirstTimeUp is True is not counted as a user change,

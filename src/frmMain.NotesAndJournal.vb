@@ -63,7 +63,7 @@ Login_Error:
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkConvertNotes.CheckedChanged
+    Private Sub chkConvertNotes_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkConvertNotes.CheckedChanged
 
         ' Changes made while bolFirstTimeUp is True are not recorded. This check appears in every
         ' change handler on the form.
@@ -792,7 +792,7 @@ Failed_Retrieving_Contacts_Folder:
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtJournal_Attachment_Extensions_To_Ignore.TextChanged
+    Private Sub txtJournal_Attachment_Extensions_To_Ignore_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtJournal_Attachment_Extensions_To_Ignore.TextChanged
 
         If Not bolFirstTimeUp Then
             bolDatabaseSettingsChanged = True
@@ -878,7 +878,7 @@ Failed_Retrieving_Contacts_Folder:
 
     End Sub
 
-    Private Sub chkOpportunities_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkJournalOpportunities.CheckedChanged
+    Private Sub chkJournalOpportunities_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkJournalOpportunities.CheckedChanged
 
         '<Pro Version Start>
 
