@@ -214,7 +214,7 @@ Display_Err_Msg:
         ' the error path, so a failed write never leaves later updates waiting.
         bolAccessingDatabaseSettings = True
         Database_Setting_Recordset = New ADODB.Recordset
-        Call Open_Records("Database_Setting", 2, "Update Database Settings", Database_Setting_Recordset)
+        Call Open_Records("Database_Setting", CursorLocationEnum.adUseServer, "Update Database Settings", Database_Setting_Recordset)
 
         ' Only the current (first) row is changed. If the table is empty, nothing is written.
         If Database_Setting_Recordset.RecordCount > 0 Then
@@ -263,7 +263,7 @@ Display_Err_Msg:
 
         bolAccessingDatabaseSettings = True
         Database_Setting_Recordset = New ADODB.Recordset
-        Call Open_Records("Database_Setting", 2, "Update Database Settings", Database_Setting_Recordset)
+        Call Open_Records("Database_Setting", CursorLocationEnum.adUseServer, "Update Database Settings", Database_Setting_Recordset)
 
         With Database_Setting_Recordset
             If .RecordCount > 0 Then
@@ -387,7 +387,7 @@ Display_Err_Msg:
 
         User_Recordset = New ADODB.Recordset
 
-        Call Open_Records("Users", 2, "Update Users Settings", User_Recordset)
+        Call Open_Records("Users", CursorLocationEnum.adUseServer, "Update Users Settings", User_Recordset)
         ' ADO Seek needs Index to be set first, and it works only when the provider supports
         ' indexes on the opened recordset.
         User_Recordset.Index = "ACT_Unique_ID"

@@ -234,8 +234,7 @@ L1:
             Users = ACTFM.Contacts.GetContactsUsers(Nothing)
 
             If Users.Count > 0 Then
-                ' 2 is adUseServer, the same cursor location passed by name elsewhere.
-                Open_Records("Users", 2, "Add ACT users for user database: 5", RecFM)
+                Open_Records("Users", CursorLocationEnum.adUseServer, "Add ACT users for user database: 5", RecFM)
 
                 For Each FWContact As ACT.FrameWork.Contacts.Contact In Users
                     Dim sName, sID As String
@@ -534,7 +533,7 @@ L1:
 
         On Error GoTo L1
 
-        Open_Records("Field_Match", 2, "Update ALL ACT Field Map", RecFM)
+        Open_Records("Field_Match", CursorLocationEnum.adUseServer, "Update ALL ACT Field Map", RecFM)
 
         With RecFM
 

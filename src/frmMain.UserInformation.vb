@@ -26,7 +26,7 @@ TryAGAIN:
         Close_Records(rsRecordset)
 
         rsRecordset = New ADODB.Recordset
-        Open_Records("Users", 2, "Display User Information 1", rsRecordset)
+        Open_Records("Users", CursorLocationEnum.adUseServer, "Display User Information 1", rsRecordset)
 
         With rsRecordset
             ' Seek only works once Index is set. adSeekFirstEQ moves to the first row with this

@@ -36,7 +36,7 @@ Partial Friend Class frmMain
 		' and the error path.
 		bolAccessingUsersDatabase = True
 		
-		Open_Records("Users", 2, "Update Users Settings", Data_Set)
+		Open_Records("Users", CursorLocationEnum.adUseServer, "Update Users Settings", Data_Set)
 		
 		With Data_Set
 			' Seek needs the index set first. It lands on the first row equal to the user ID, or
