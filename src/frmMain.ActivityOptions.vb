@@ -576,7 +576,7 @@ Local_Error:
         iReply = MsgBox("This action will reset all user and field mappings. Do you want to continue?", MsgBoxStyle.YesNoCancel)
 
         ' MsgBox returns 2 for Cancel and 7 for No, so only Yes continues.
-        If iReply = 2 Or iReply = 7 Then Exit Sub
+        If iReply = vbCancel Or iReply = vbNo Then Exit Sub
 
         ' Late-bound COM call. A failure in either call goes to Local_Error, which shows the same
         ' message as the empty-name case.
@@ -676,7 +676,7 @@ Local_Error:
         iReply = MsgBox("This action will reset the User Administration Name and Password. Do you want to continue?", MsgBoxStyle.YesNoCancel)
 
         ' 2 is Cancel and 7 is No, so only Yes continues.
-        If iReply = 2 Or iReply = 7 Then Exit Sub
+        If iReply = vbCancel Or iReply = vbNo Then Exit Sub
 
 
         myLogin = ACT_Login_With_Username_And_Password("Enter Username Here", "Enter Password Here", txtDatabase.Text)

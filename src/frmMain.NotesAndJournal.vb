@@ -258,14 +258,14 @@ Login_Error:
 
                 Select Case lvItem.SubItems(1).Text
                     Case "s" 'ACT! field is string
-                        Add_Outlook_Field(strOutlookField, 1, True)
-                        rstOutlookFields.Fields("Outlook_Field_Type").Value = 1
+                        Add_Outlook_Field(strOutlookField, olText, True)
+                        rstOutlookFields.Fields("Outlook_Field_Type").Value = olText
                     Case "d" 'ACT! field is date
-                        Add_Outlook_Field(strOutlookField, 5, True)
-                        rstOutlookFields.Fields("Outlook_Field_Type").Value = 5
+                        Add_Outlook_Field(strOutlookField, olDateTime, True)
+                        rstOutlookFields.Fields("Outlook_Field_Type").Value = olDateTime
                     Case "n" 'ACT! field is number
-                        Add_Outlook_Field(strOutlookField, 3, True)
-                        rstOutlookFields.Fields("Outlook_Field_Type").Value = 3
+                        Add_Outlook_Field(strOutlookField, olNumber, True)
+                        rstOutlookFields.Fields("Outlook_Field_Type").Value = olNumber
                 End Select
 
                 rstOutlookFields.Update()
