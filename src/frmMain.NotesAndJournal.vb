@@ -18,19 +18,11 @@ Partial Friend Class frmMain
     Private Sub TestLogin_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TestLogin.Click
 
         Dim CurrentLogin As Login_Record
-        Dim ACTDatabaseExt As String
-        Dim ACTDatabase As String
-        Dim ACTUsername As String
-        Dim ACTPassword As String
 
 
         On Error GoTo Login_Error
 
-        ACTUsername = txtUsernameLogin.Text
-        ACTPassword = txtACTUserPassword.Text
-        ACTDatabase = txtDatabase.Text
-
-        CurrentLogin = ACT_Login_With_Username_And_Password(ACTUsername, ACTPassword, ACTDatabase)
+        CurrentLogin = ACT_Login_With_Username_And_Password(txtUsernameLogin.Text, txtACTUserPassword.Text, txtDatabase.Text)
 
         If CurrentLogin.bolLoginSuccess Then
             MsgBox("Login succeeded!")
