@@ -433,7 +433,7 @@ errHandler:
         Dim iCount As Integer
         ' This location code appears in the error message, so a failure can be placed within this
         ' method.
-        Dim strCurrnet_Location As String = "110004"
+        Dim strCurrent_Location As String = "110004"
         On Error GoTo errHandler
         If bolValidLicense = False Then
             MsgBox("Your license has expired.")
@@ -470,11 +470,11 @@ errHandler:
             MsgBox("Database selected does not exist!")
         End If
 
-        strCurrnet_Location = "110005"
+        strCurrent_Location = "110005"
         On Error Resume Next
         Exit Sub
 errHandler:
-        MsgBox("Error " & strCurrnet_Location & " on View Contacts. Error: " & Err.Description)
+        MsgBox("Error " & strCurrent_Location & " on View Contacts. Error: " & Err.Description)
     End Sub
     ''' <summary>
     ''' Typing in a folder box is never accepted as a folder choice. Every key release shows this
