@@ -17,7 +17,7 @@ Partial Friend Class frmMain
 
     Private Sub PictureBox1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
-        Dim strContactsDatabase, strCallsDatabase As String
+        Dim strContactsDatabase, strHistoryDatabase As String
         Dim Outlook_Goto_Dev_Folders As Object
         Dim iNewSetting As Integer
         Dim bolNewUserDBSet As Boolean
@@ -26,7 +26,7 @@ Partial Friend Class frmMain
         Dim Contact_Recordset As ADODB.Recordset
 
         strContactsDatabase = ""
-        strCallsDatabase = ""
+        strHistoryDatabase = ""
 
         On Error GoTo Local_Error
 
@@ -64,10 +64,10 @@ Partial Friend Class frmMain
         ' Lets the status text and colour repaint before PickFolder blocks this thread.
         Application.DoEvents()
 
-        Dim Current_Folder As Object
-        Current_Folder = GlobalVariables.gOutlookApplication.ActiveWindow()
-        If Not Current_Folder Is Nothing Then
-            Current_Folder.display()
+        Dim objWindow As Object
+        objWindow = GlobalVariables.gOutlookApplication.ActiveWindow()
+        If Not objWindow Is Nothing Then
+            objWindow.display()
         End If
 
         'Need to set manually to IPM.Contact else you get all folders.
@@ -142,7 +142,7 @@ Partial Friend Class frmMain
                 ' Seek moves to the current user's row.
                 If Not .EOF Then
                     strContactsDatabase = .Fields("User_Contacts_Database").Value
-                    strCallsDatabase = .Fields("User_History_Database").Value
+                    strHistoryDatabase = .Fields("User_History_Database").Value
 
                     'Must update both databases if change this query by checking for calls too.
                     .Index = "ACT_Unique_ID"
@@ -156,7 +156,7 @@ Partial Friend Class frmMain
                         ' The current user now points at the same databases as the row that
                         ' already uses this folder.
                         .Fields("User_Contacts_Database").Value = strContactsDatabase
-                        .Fields("User_History_Database").Value = strCallsDatabase
+                        .Fields("User_History_Database").Value = strHistoryDatabase
 
                         .Update()
                         .Requery()
@@ -174,7 +174,7 @@ Partial Friend Class frmMain
 
                         If .EOF Then
                             strContactsDatabase = "SyncContacts_User" & iNewSetting
-                            strCallsDatabase = "History_List" & iNewSetting
+                            strHistoryDatabase = "History_List" & iNewSetting
 
                             bolNewUserDBSet = True
 
@@ -191,7 +191,7 @@ Partial Friend Class frmMain
                         .Fields("Contact_Folder_StoreID").Value = ContactFolder_ParentStoreID
 
                         .Fields("User_Contacts_Database").Value = strContactsDatabase
-                        .Fields("User_History_Database").Value = strCallsDatabase
+                        .Fields("User_History_Database").Value = strHistoryDatabase
 
                         .Update()
                         .Requery()
@@ -211,7 +211,7 @@ Partial Friend Class frmMain
                     If bolNewUserDBSet = True Then
                         'Clear out all the records and start afresh.
                         Delete_All_Records_In_Recordset(strContactsDatabase)
-                        Delete_All_Records_In_Recordset(strCallsDatabase)
+                        Delete_All_Records_In_Recordset(strHistoryDatabase)
                     End If
                 End If
             End With
