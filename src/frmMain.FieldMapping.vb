@@ -387,8 +387,8 @@ L1:
 
     Private Sub AddProperty_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddProperty.Click
 
-        Dim frmAddCustomer As New frmAddOutlookUserProperty
-        frmAddCustomer.Show()
+        Dim frmAddUserProperty As New frmAddOutlookUserProperty
+        frmAddUserProperty.Show()
 
     End Sub
 
