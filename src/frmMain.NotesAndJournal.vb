@@ -18,19 +18,11 @@ Partial Friend Class frmMain
     Private Sub TestLogin_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TestLogin.Click
 
         Dim CurrentLogin As Login_Record
-        Dim ACTDatabaseExt As String
-        Dim ACTDatabase As String
-        Dim ACTUsername As String
-        Dim ACTPassword As String
 
 
         On Error GoTo Login_Error
 
-        ACTUsername = txtUsernameLogin.Text
-        ACTPassword = txtACTUserPassword.Text
-        ACTDatabase = txtDatabase.Text
-
-        CurrentLogin = ACT_Login_With_Username_And_Password(ACTUsername, ACTPassword, ACTDatabase)
+        CurrentLogin = ACT_Login_With_Username_And_Password(txtUsernameLogin.Text, txtACTUserPassword.Text, txtDatabase.Text)
 
         If CurrentLogin.bolLoginSuccess Then
             MsgBox("Login succeeded!")
@@ -63,7 +55,7 @@ Login_Error:
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkConvertNotes.CheckedChanged
+    Private Sub chkConvertNotes_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkConvertNotes.CheckedChanged
 
         ' Changes made while bolFirstTimeUp is True are not recorded. This check appears in every
         ' change handler on the form.
@@ -258,14 +250,14 @@ Login_Error:
 
                 Select Case lvItem.SubItems(1).Text
                     Case "s" 'ACT! field is string
-                        Add_Outlook_Field(strOutlookField, 1, True)
-                        rstOutlookFields.Fields("Outlook_Field_Type").Value = 1
+                        Add_Outlook_Field(strOutlookField, olText, True)
+                        rstOutlookFields.Fields("Outlook_Field_Type").Value = olText
                     Case "d" 'ACT! field is date
-                        Add_Outlook_Field(strOutlookField, 5, True)
-                        rstOutlookFields.Fields("Outlook_Field_Type").Value = 5
+                        Add_Outlook_Field(strOutlookField, olDateTime, True)
+                        rstOutlookFields.Fields("Outlook_Field_Type").Value = olDateTime
                     Case "n" 'ACT! field is number
-                        Add_Outlook_Field(strOutlookField, 3, True)
-                        rstOutlookFields.Fields("Outlook_Field_Type").Value = 3
+                        Add_Outlook_Field(strOutlookField, olNumber, True)
+                        rstOutlookFields.Fields("Outlook_Field_Type").Value = olNumber
                 End Select
 
                 rstOutlookFields.Update()
@@ -792,7 +784,7 @@ Failed_Retrieving_Contacts_Folder:
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtJournal_Attachment_Extensions_To_Ignore.TextChanged
+    Private Sub txtJournal_Attachment_Extensions_To_Ignore_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtJournal_Attachment_Extensions_To_Ignore.TextChanged
 
         If Not bolFirstTimeUp Then
             bolDatabaseSettingsChanged = True
@@ -878,7 +870,7 @@ Failed_Retrieving_Contacts_Folder:
 
     End Sub
 
-    Private Sub chkOpportunities_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkJournalOpportunities.CheckedChanged
+    Private Sub chkJournalOpportunities_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkJournalOpportunities.CheckedChanged
 
         '<Pro Version Start>
 

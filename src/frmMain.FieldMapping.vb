@@ -234,8 +234,7 @@ L1:
             Users = ACTFM.Contacts.GetContactsUsers(Nothing)
 
             If Users.Count > 0 Then
-                ' 2 is adUseServer, the same cursor location passed by name elsewhere.
-                Open_Records("Users", 2, "Add ACT users for user database: 5", RecFM)
+                Open_Records("Users", CursorLocationEnum.adUseServer, "Add ACT users for user database: 5", RecFM)
 
                 For Each FWContact As ACT.FrameWork.Contacts.Contact In Users
                     Dim sName, sID As String
@@ -320,7 +319,7 @@ L1:
 
     End Sub
 
-    Private Sub ListFieldsToConvert_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListFieldsToConvert.Click
+    Private Sub ListFieldsToConvert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListFieldsToConvert.Click
 
         'Make the field darker and the text in black.
         On Error GoTo L1
@@ -371,7 +370,7 @@ L1:
 
     End Sub
 
-    Private Sub ListNewOutlookFields_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListNewOutlookFields.Click
+    Private Sub ListNewOutlookFields_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListNewOutlookFields.Click
 
         Current_Outlook_Item = ListNewOutlookFields.SelectedItems(0)
 
@@ -388,8 +387,8 @@ L1:
 
     Private Sub AddProperty_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddProperty.Click
 
-        Dim frmAddCustomer As New frmAddOutlookUserProperty
-        frmAddCustomer.Show()
+        Dim frmAddUserProperty As New frmAddOutlookUserProperty
+        frmAddUserProperty.Show()
 
     End Sub
 
@@ -534,7 +533,7 @@ L1:
 
         On Error GoTo L1
 
-        Open_Records("Field_Match", 2, "Update ALL ACT Field Map", RecFM)
+        Open_Records("Field_Match", CursorLocationEnum.adUseServer, "Update ALL ACT Field Map", RecFM)
 
         With RecFM
 

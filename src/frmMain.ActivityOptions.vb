@@ -17,7 +17,7 @@ Partial Friend Class frmMain
 
     Private Sub PictureBox1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
-        Dim strContactsDatabase, strCallsDatabase As String
+        Dim strContactsDatabase, strHistoryDatabase As String
         Dim Outlook_Goto_Dev_Folders As Object
         Dim iNewSetting As Integer
         Dim bolNewUserDBSet As Boolean
@@ -26,7 +26,7 @@ Partial Friend Class frmMain
         Dim Contact_Recordset As ADODB.Recordset
 
         strContactsDatabase = ""
-        strCallsDatabase = ""
+        strHistoryDatabase = ""
 
         On Error GoTo Local_Error
 
@@ -64,10 +64,10 @@ Partial Friend Class frmMain
         ' Lets the status text and colour repaint before PickFolder blocks this thread.
         Application.DoEvents()
 
-        Dim Current_Folder As Object
-        Current_Folder = GlobalVariables.gOutlookApplication.ActiveWindow()
-        If Not Current_Folder Is Nothing Then
-            Current_Folder.display()
+        Dim objWindow As Object
+        objWindow = GlobalVariables.gOutlookApplication.ActiveWindow()
+        If Not objWindow Is Nothing Then
+            objWindow.display()
         End If
 
         'Need to set manually to IPM.Contact else you get all folders.
@@ -142,7 +142,7 @@ Partial Friend Class frmMain
                 ' Seek moves to the current user's row.
                 If Not .EOF Then
                     strContactsDatabase = .Fields("User_Contacts_Database").Value
-                    strCallsDatabase = .Fields("User_History_Database").Value
+                    strHistoryDatabase = .Fields("User_History_Database").Value
 
                     'Must update both databases if change this query by checking for calls too.
                     .Index = "ACT_Unique_ID"
@@ -156,7 +156,7 @@ Partial Friend Class frmMain
                         ' The current user now points at the same databases as the row that
                         ' already uses this folder.
                         .Fields("User_Contacts_Database").Value = strContactsDatabase
-                        .Fields("User_History_Database").Value = strCallsDatabase
+                        .Fields("User_History_Database").Value = strHistoryDatabase
 
                         .Update()
                         .Requery()
@@ -174,7 +174,7 @@ Partial Friend Class frmMain
 
                         If .EOF Then
                             strContactsDatabase = "SyncContacts_User" & iNewSetting
-                            strCallsDatabase = "History_List" & iNewSetting
+                            strHistoryDatabase = "History_List" & iNewSetting
 
                             bolNewUserDBSet = True
 
@@ -191,7 +191,7 @@ Partial Friend Class frmMain
                         .Fields("Contact_Folder_StoreID").Value = ContactFolder_ParentStoreID
 
                         .Fields("User_Contacts_Database").Value = strContactsDatabase
-                        .Fields("User_History_Database").Value = strCallsDatabase
+                        .Fields("User_History_Database").Value = strHistoryDatabase
 
                         .Update()
                         .Requery()
@@ -211,7 +211,7 @@ Partial Friend Class frmMain
                     If bolNewUserDBSet = True Then
                         'Clear out all the records and start afresh.
                         Delete_All_Records_In_Recordset(strContactsDatabase)
-                        Delete_All_Records_In_Recordset(strCallsDatabase)
+                        Delete_All_Records_In_Recordset(strHistoryDatabase)
                     End If
                 End If
             End With
@@ -440,7 +440,7 @@ Local_Error:
     ''' These fields set the database-level flag, not the per-user one, so switching users does not
     ''' trigger a save of them.
     ''' </summary>
-    Private Sub txtACTUsername_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAdminUsername.TextChanged
+    Private Sub txtAdminUsername_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAdminUsername.TextChanged
         If GlobalVariables.bolFirstTimeUp = False Then
             bolDatabaseSettingsChanged = True
         End If
@@ -576,7 +576,7 @@ Local_Error:
         iReply = MsgBox("This action will reset all user and field mappings. Do you want to continue?", MsgBoxStyle.YesNoCancel)
 
         ' MsgBox returns 2 for Cancel and 7 for No, so only Yes continues.
-        If iReply = 2 Or iReply = 7 Then Exit Sub
+        If iReply = vbCancel Or iReply = vbNo Then Exit Sub
 
         ' Late-bound COM call. A failure in either call goes to Local_Error, which shows the same
         ' message as the empty-name case.
@@ -676,7 +676,7 @@ Local_Error:
         iReply = MsgBox("This action will reset the User Administration Name and Password. Do you want to continue?", MsgBoxStyle.YesNoCancel)
 
         ' 2 is Cancel and 7 is No, so only Yes continues.
-        If iReply = 2 Or iReply = 7 Then Exit Sub
+        If iReply = vbCancel Or iReply = vbNo Then Exit Sub
 
 
         myLogin = ACT_Login_With_Username_And_Password("Enter Username Here", "Enter Password Here", txtDatabase.Text)
