@@ -43,18 +43,18 @@ Friend Class frmAddOutlookUserProperty
 				' Outlook_Field_Type: String 1, Date/Time 5, Number 3.
 				Select Case ComboUserFieldType.Text
 					Case "String"
-						Add_Outlook_Field(txtOutlookUserField.Text, 1, True)
-						Outlook_Fields.Fields("Outlook_Field_Type").Value = 1
+						Add_Outlook_Field(txtOutlookUserField.Text, olText, True)
+						Outlook_Fields.Fields("Outlook_Field_Type").Value = olText
 						MsgBox("Field " & txtOutlookUserField.Text & " added to Outlook User fields.")
 						txtOutlookUserField.Text = ""
 					Case "Date/Time"
-						Add_Outlook_Field(txtOutlookUserField.Text, 5, True)
-						Outlook_Fields.Fields("Outlook_Field_Type").Value = 5
+						Add_Outlook_Field(txtOutlookUserField.Text, olDateTime, True)
+						Outlook_Fields.Fields("Outlook_Field_Type").Value = olDateTime
 						MsgBox("Field " & txtOutlookUserField.Text & " added to Outlook User fields.")
 						txtOutlookUserField.Text = ""
 					Case "Number"
-						Add_Outlook_Field(txtOutlookUserField.Text, 3, True)
-						Outlook_Fields.Fields("Outlook_Field_Type").Value = 3
+						Add_Outlook_Field(txtOutlookUserField.Text, olNumber, True)
+						Outlook_Fields.Fields("Outlook_Field_Type").Value = olNumber
 						MsgBox("Field " & txtOutlookUserField.Text & " added to Outlook User fields.")
 						txtOutlookUserField.Text = ""
 					' The type box is a free-text dropdown, so typed values land here.

@@ -117,7 +117,7 @@ Partial Friend Class frmRetrieveUserFields
                     OutlookFolderItem = ContactFolder.Items.Item(intloop)
 
                     '--- is it a contact?
-                    If OutlookFolderItem.Class = 40 Then
+                    If OutlookFolderItem.Class = olContact Then
                         Current_Contact = ListNewContacts.Items.Add(OutlookFolderItem.LastName)
                         Current_Contact.SubItems.Add(OutlookFolderItem.FirstName)
                         '--- Then add the contact ID.
@@ -246,17 +246,17 @@ TrapErrors:
                     ' every other tag to 1.
                     Select Case ListNewUserfields.CheckedItems.Item(intloop).SubItems(1).Text
                         Case "s"
-                            rsUserFields.Fields("Outlook_Field_Type").Value = 1
-                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, 1, True)
+                            rsUserFields.Fields("Outlook_Field_Type").Value = olText
+                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, olText, True)
                         Case "d"
-                            rsUserFields.Fields("Outlook_Field_Type").Value = 5
-                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, 5, True)
+                            rsUserFields.Fields("Outlook_Field_Type").Value = olDateTime
+                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, olDateTime, True)
                         Case "n"
-                            rsUserFields.Fields("Outlook_Field_Type").Value = 3
-                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, 3, True)
+                            rsUserFields.Fields("Outlook_Field_Type").Value = olNumber
+                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, olNumber, True)
                         Case Else
-                            rsUserFields.Fields("Outlook_Field_Type").Value = 1
-                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, 1, True)
+                            rsUserFields.Fields("Outlook_Field_Type").Value = olText
+                            Call Add_Outlook_Field(ListNewUserfields.CheckedItems.Item(intloop).Text, olText, True)
                     End Select
                     rsUserFields.Update()
                     rsUserFields.Requery()

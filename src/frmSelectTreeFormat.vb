@@ -169,14 +169,14 @@ Public Class frmSelectTreeFormat
         If Err.Number Then
             Err.Clear()
             On Error GoTo Create_Tree_Error
-            ContactFolderFound = olFolder.Folders.Add(ContactParent.Text, 10)
+            ContactFolderFound = olFolder.Folders.Add(ContactParent.Text, olFolderContacts)
         End If
         On Error Resume Next
         CalendarFolderFound = olFolder.Folders.Item(CalendarParent.Text)
         If Err.Number Then
             Err.Clear()
             On Error GoTo Create_Tree_Error
-            CalendarFolderFound = olFolder.Folders.Add(CalendarParent.Text, 9)
+            CalendarFolderFound = olFolder.Folders.Add(CalendarParent.Text, olFolderCalendar)
         End If
 
         On Error Resume Next
@@ -185,7 +185,7 @@ Public Class frmSelectTreeFormat
         If Err.Number Then
             Err.Clear()
             On Error GoTo Create_Tree_Error
-            TaskFolderFound = olFolder.Folders.Add(TaskParent.Text, 13)
+            TaskFolderFound = olFolder.Folders.Add(TaskParent.Text, olFolderTasks)
         End If
         On Error GoTo Create_Tree_Error
 
@@ -249,7 +249,7 @@ Public Class frmSelectTreeFormat
                         If Err.Number Then
                             Err.Clear()
                             On Error GoTo Create_Tree_Error
-                            UserTaskFolder = TaskFolderFound.Folders.Add(TaskFolderNode.Text, 13)
+                            UserTaskFolder = TaskFolderFound.Folders.Add(TaskFolderNode.Text, olFolderTasks)
                         End If
                         On Error GoTo Create_Tree_Error
 
@@ -272,7 +272,7 @@ Public Class frmSelectTreeFormat
                         If Err.Number Then
                             Err.Clear()
                             On Error GoTo Create_Tree_Error
-                            UserCalendarFolder = CalendarFolderFound.Folders.Add(CalendarFolderNode.Text, 9)
+                            UserCalendarFolder = CalendarFolderFound.Folders.Add(CalendarFolderNode.Text, olFolderCalendar)
                         End If
                         On Error GoTo Create_Tree_Error
 
@@ -286,7 +286,7 @@ Public Class frmSelectTreeFormat
                         If Err.Number Then
                             Err.Clear()
                             On Error GoTo Create_Tree_Error
-                            UserTaskFolder = TaskFolderFound.Folders.Add(TaskFolderNode.Text, 13)
+                            UserTaskFolder = TaskFolderFound.Folders.Add(TaskFolderNode.Text, olFolderTasks)
                         End If
                         On Error GoTo Create_Tree_Error
 
